@@ -1,7 +1,7 @@
 Namespace ClinicalPathWay
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class CPBindSuccessForm
-    Inherits DrararenLib.DrararenForm
+    Inherits VicoLib.VicoForm
 
     'Form 重写 Dispose，以清理组件列表。
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -37,7 +37,7 @@ Partial Class CPBindSuccessForm
         Me.lblDiagnosis = New System.Windows.Forms.Label
         Me.lblCPName = New System.Windows.Forms.Label
         Me.Label5 = New System.Windows.Forms.Label
-        Me.btnGotoCPManager = New DrararenLib.ImageLabel
+        Me.btnGotoCPManager = New VicoLib.ImageLabel
         Me.pnl_MainTop.SuspendLayout()
         Me.pnl_MainBottom.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -252,7 +252,7 @@ Partial Class CPBindSuccessForm
         Me.Controls.Add(Me.lblVisitID)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label5)
-        Me.FormType = DrararenLib.DrararenForm.FormTypes.FixedDialog
+        Me.FormType = VicoLib.VicoForm.FormTypes.FixedDialog
         Me.Name = "CPBindSuccessForm"
         Me.TitleText = "成功引入路径"
         Me.Controls.SetChildIndex(Me.Label5, 0)
@@ -283,7 +283,7 @@ Partial Class CPBindSuccessForm
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents btnGotoCPManager As DrararenLib.ImageLabel
+    Friend WithEvents btnGotoCPManager As VicoLib.ImageLabel
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label

@@ -1,9 +1,9 @@
 Imports CommonLib.GlobalEnum
-Imports DrararenLib
+Imports VicoLib
 Imports CommonLib.ClassBizParmeter
 Namespace ClinicalPathWay
 Public Class CPBindSuccessForm
-    Inherits DrararenForm
+    Inherits VicoForm
 
     Public Event GotoCPManager(ByVal eEvent As CommonLib.GlobalEnum.Enum_Action)
 

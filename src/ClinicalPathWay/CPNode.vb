@@ -1,10 +1,10 @@
-Imports IHDWSAccess.LANNEVELExtended
+Imports IHDWSAccess.IHDExtended
 
 Namespace ClinicalPathWay
 Public Class CPNode
     Private _szOriginal As Size
-    Private _clsPhaseIns As LANNEVELClinicalPathway.PhaseInstance
-    Private _clsPhase As LANNEVELClinicalPathway.Phase
+    Private _clsPhaseIns As IHDClinicalPathway.PhaseInstance
+    Private _clsPhase As IHDClinicalPathway.Phase
     Private _clsChildNodeList As List(Of CPNode)
     Private _clsParentNode As CPNode
     Private _strLastingTime As String
@@ -212,19 +212,19 @@ Public Class CPNode
             _clsChildNodeList = value
         End Set
     End Property
-    Public Property clsPhase() As IHDWSAccess.LANNEVELExtended.LANNEVELClinicalPathway.Phase
+    Public Property clsPhase() As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase
         Get
             Return _clsPhase
         End Get
-        Set(ByVal value As IHDWSAccess.LANNEVELExtended.LANNEVELClinicalPathway.Phase)
+        Set(ByVal value As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase)
             _clsPhase = value
         End Set
     End Property
-    Public Property clsPhaseIns() As IHDWSAccess.LANNEVELExtended.LANNEVELClinicalPathway.PhaseInstance
+    Public Property clsPhaseIns() As IHDWSAccess.IHDExtended.IHDClinicalPathway.PhaseInstance
         Get
             Return _clsPhaseIns
         End Get
-        Set(ByVal value As IHDWSAccess.LANNEVELExtended.LANNEVELClinicalPathway.PhaseInstance)
+        Set(ByVal value As IHDWSAccess.IHDExtended.IHDClinicalPathway.PhaseInstance)
             _clsPhaseIns = value
         End Set
     End Property

@@ -1,7 +1,7 @@
 Namespace ClinicalPathWay
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class WizardForm
-    Inherits DrararenLib.DrararenForm
+    Inherits VicoLib.VicoForm
 
     'Form 重写 Dispose，以清理组件列表。
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -26,10 +26,10 @@ Partial Class WizardForm
         Me.rtxtNaviInfo = New System.Windows.Forms.RichTextBox
         Me.pnlMain = New System.Windows.Forms.Panel
         Me.Panel2 = New System.Windows.Forms.Panel
-        Me.btnClose = New DrararenLib.SkinButton
-        Me.btnPrevious = New DrararenLib.SkinButton
-        Me.btnNext = New DrararenLib.SkinButton
-        Me.dgvApplySheet = New CommonLib.DrararenDataGridView
+        Me.btnClose = New CommonLib.SkinButton
+        Me.btnPrevious = New CommonLib.SkinButton
+        Me.btnNext = New CommonLib.SkinButton
+        Me.dgvApplySheet = New CommonLib.VicoDataGridView
         Me.colApplySheet = New CommonLib.DataGridViewExtendedTextBoxColumn
         Me.btnSetSheetVisible = New System.Windows.Forms.Panel
         Me.pnl_MainTop.SuspendLayout()
@@ -102,7 +102,7 @@ Partial Class WizardForm
         Me.btnClose.ActiveColor = System.Drawing.Color.Silver
         Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnClose.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.btnClose.ButtonType = DrararenLib.SkinButton.BtnType.Default
+        Me.btnClose.ButtonType = CommonLib.SkinButton.BtnType.Default
         Me.btnClose.DisabledColor = System.Drawing.Color.DimGray
         Me.btnClose.Font = New System.Drawing.Font("宋体", 10.5!)
         Me.btnClose.HoverColor = System.Drawing.Color.Gold
@@ -118,7 +118,7 @@ Partial Class WizardForm
         Me.btnPrevious.ActiveColor = System.Drawing.Color.Silver
         Me.btnPrevious.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnPrevious.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.btnPrevious.ButtonType = DrararenLib.SkinButton.BtnType.Default
+        Me.btnPrevious.ButtonType = CommonLib.SkinButton.BtnType.Default
         Me.btnPrevious.DisabledColor = System.Drawing.Color.DimGray
         Me.btnPrevious.Font = New System.Drawing.Font("宋体", 10.5!)
         Me.btnPrevious.HoverColor = System.Drawing.Color.Gold
@@ -134,7 +134,7 @@ Partial Class WizardForm
         Me.btnNext.ActiveColor = System.Drawing.Color.Silver
         Me.btnNext.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnNext.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.btnNext.ButtonType = DrararenLib.SkinButton.BtnType.Default
+        Me.btnNext.ButtonType = CommonLib.SkinButton.BtnType.Default
         Me.btnNext.DisabledColor = System.Drawing.Color.DimGray
         Me.btnNext.Font = New System.Drawing.Font("宋体", 10.5!)
         Me.btnNext.HoverColor = System.Drawing.Color.Gold
@@ -197,7 +197,7 @@ Partial Class WizardForm
         Me.colApplySheet.DecimalPoint = True
         Me.colApplySheet.Editable = True
         Me.colApplySheet.HeaderText = "申请单"
-        Me.colApplySheet.KeyStrokes = DrararenLib.ExtendedTextbox.KeystrokeOption.DefaultKeys
+        Me.colApplySheet.KeyStrokes = VicoLib.ExtendedTextbox.KeystrokeOption.DefaultKeys
         Me.colApplySheet.MaxByteLength = 32767
         Me.colApplySheet.MaximumNum = 999999999.0R
         Me.colApplySheet.MinimumNum = -999999999.0R
@@ -205,7 +205,7 @@ Partial Class WizardForm
         Me.colApplySheet.Name = "colApplySheet"
         Me.colApplySheet.ReadOnly = True
         Me.colApplySheet.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.colApplySheet.TextLanguage = DrararenLib.ExtendedTextbox.TextLanguageOption.SimplifiedChinese
+        Me.colApplySheet.TextLanguage = VicoLib.ExtendedTextbox.TextLanguageOption.SimplifiedChinese
         Me.colApplySheet.Width = 150
         '
         'btnSetSheetVisible
@@ -249,11 +249,11 @@ Partial Class WizardForm
     Friend WithEvents rtxtNaviInfo As System.Windows.Forms.RichTextBox
     Friend WithEvents pnlMain As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents btnNext As DrararenLib.SkinButton
-    Friend WithEvents btnClose As DrararenLib.SkinButton
-    Friend WithEvents dgvApplySheet As CommonLib.DrararenDataGridView
+    Friend WithEvents btnNext As CommonLib.SkinButton
+    Friend WithEvents btnClose As CommonLib.SkinButton
+    Friend WithEvents dgvApplySheet As CommonLib.VicoDataGridView
     Friend WithEvents colApplySheet As CommonLib.DataGridViewExtendedTextBoxColumn
-    Friend WithEvents btnPrevious As DrararenLib.SkinButton
+    Friend WithEvents btnPrevious As CommonLib.SkinButton
     Friend WithEvents btnSetSheetVisible As System.Windows.Forms.Panel
 End Class
 End Namespace

@@ -1,7 +1,7 @@
-Imports DrararenLib
+Imports VicoLib
 Imports CommonLib
 Imports IHDWSAccess
-Imports IHDWSAccess.LANNEVELExtended
+Imports IHDWSAccess.IHDExtended
 
 Namespace ClinicalPathWay
 ''' <summary>
@@ -133,8 +133,8 @@ LOOPEND:
 
                 If bItemIsSelected Then
                     '获取之前的元素是否能够自动关闭，如果能够自动关闭，并且之前的也完成了数据采集那么关闭
-                    If Not m_clsNaviInfoList(nPrevIndex).bPreviousEnable AndAlso m_clsNaviInfoList(nPrevIndex).objMain IsNot Nothing AndAlso TypeOf (m_clsNaviInfoList(nPrevIndex).objMain) Is DrararenLib.DrararenForm Then
-                        Dim frm As DrararenLib.DrararenForm = m_clsNaviInfoList(nPrevIndex).objMain
+                    If Not m_clsNaviInfoList(nPrevIndex).bPreviousEnable AndAlso m_clsNaviInfoList(nPrevIndex).objMain IsNot Nothing AndAlso TypeOf (m_clsNaviInfoList(nPrevIndex).objMain) Is VicoLib.VicoForm Then
+                        Dim frm As VicoLib.VicoForm = m_clsNaviInfoList(nPrevIndex).objMain
                         If frm.Visible = True Then
                             frm.Close()
                             If frm.Visible = True Then
@@ -159,13 +159,13 @@ LOOPEND:
                         ' list. The row Tag type later decides which of clsCurItemGroup and
                         ' clsCurItemGroupIns is filled.
                         If (Not (m_clsNaviInfoList(i).clsApplySheetInsList) Is Nothing) AndAlso (m_clsNaviInfoList(i).clsApplySheetInsList.Count > 0) Then
-                            For Each objUnitItemGp As LANNEVELClinicalPathway.UnitItemGroupInstance In m_clsNaviInfoList(i).clsApplySheetInsList
+                            For Each objUnitItemGp As IHDClinicalPathway.UnitItemGroupInstance In m_clsNaviInfoList(i).clsApplySheetInsList
                                 Dim intRowIndex As Integer = dgvApplySheet.Rows.Add()
                                 dgvApplySheet.Rows(intRowIndex).Cells(Me.colApplySheet.Index).Value = objUnitItemGp.name
                                 dgvApplySheet.Rows(intRowIndex).Tag = objUnitItemGp
                             Next
                         Else
-                            For Each objUnitItemGp As LANNEVELClinicalPathway.UnitItemGroup In m_clsNaviInfoList(i).clsApplySheetList
+                            For Each objUnitItemGp As IHDClinicalPathway.UnitItemGroup In m_clsNaviInfoList(i).clsApplySheetList
                                 Dim intRowIndex As Integer = dgvApplySheet.Rows.Add()
                                 dgvApplySheet.Rows(intRowIndex).Cells(Me.colApplySheet.Index).Value = objUnitItemGp.name
                                 dgvApplySheet.Rows(intRowIndex).Tag = objUnitItemGp
@@ -177,9 +177,9 @@ LOOPEND:
 
                     btnPrevious.Visible = m_clsNaviInfoList(i).bPreviousEnable
 
-                    If (Not (m_clsNaviInfoList(i).objMain) Is Nothing) AndAlso (TypeOf (m_clsNaviInfoList(i).objMain) Is DrararenLib.DrararenForm) Then
-                        Dim objForm As DrararenLib.DrararenForm = m_clsNaviInfoList(i).objMain
-                        objForm.FormType = DrararenLib.DrararenForm.FormTypes.SubForm
+                    If (Not (m_clsNaviInfoList(i).objMain) Is Nothing) AndAlso (TypeOf (m_clsNaviInfoList(i).objMain) Is VicoLib.VicoForm) Then
+                        Dim objForm As VicoLib.VicoForm = m_clsNaviInfoList(i).objMain
+                        objForm.FormType = VicoLib.VicoForm.FormTypes.SubForm
                         ' A form must not be top level to be hosted inside pnlMain.
                         objForm.TopLevel = False
                         If TypeOf objForm Is CPBindSuccessForm Then
@@ -287,7 +287,7 @@ LOOPEND:
             wizEventArgs.clsCurItemGroup = Nothing
             wizEventArgs.clsCurItemGroupIns = Nothing
         Else
-            If TypeOf dgvApplySheet.CurrentRow.Tag Is LANNEVELClinicalPathway.UnitItemGroupInstance Then
+            If TypeOf dgvApplySheet.CurrentRow.Tag Is IHDClinicalPathway.UnitItemGroupInstance Then
                 wizEventArgs.clsCurItemGroup = Nothing
                 wizEventArgs.clsCurItemGroupIns = dgvApplySheet.CurrentRow.Tag
             Else
@@ -311,7 +311,7 @@ LOOPEND:
                 wizEventArgs.clsCurItemGroup = Nothing
                 wizEventArgs.clsCurItemGroupIns = Nothing
             Else
-                If TypeOf dgvApplySheet.CurrentRow.Tag Is LANNEVELClinicalPathway.UnitItemGroupInstance Then
+                If TypeOf dgvApplySheet.CurrentRow.Tag Is IHDClinicalPathway.UnitItemGroupInstance Then
                     wizEventArgs.clsCurItemGroup = Nothing
                     wizEventArgs.clsCurItemGroupIns = dgvApplySheet.CurrentRow.Tag
                 Else
@@ -337,8 +337,8 @@ LOOPEND:
     ''' </summary>
     Private Sub WizardForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '判断窗体是否能够关闭，如果现在Page关闭不了，那么不能关闭窗体
-        If m_clsNaviInfoList(m_nNaviIndex).objMain IsNot Nothing AndAlso TypeOf (m_clsNaviInfoList(m_nNaviIndex).objMain) Is DrararenLib.DrararenForm Then
-            Dim frm As DrararenLib.DrararenForm = m_clsNaviInfoList(m_nNaviIndex).objMain
+        If m_clsNaviInfoList(m_nNaviIndex).objMain IsNot Nothing AndAlso TypeOf (m_clsNaviInfoList(m_nNaviIndex).objMain) Is VicoLib.VicoForm Then
+            Dim frm As VicoLib.VicoForm = m_clsNaviInfoList(m_nNaviIndex).objMain
             If frm.Visible = True Then
                 frm.Close()
                 If frm.Visible = True Then
@@ -361,7 +361,7 @@ LOOPEND:
                 wizEventArgs.clsCurItemGroup = Nothing
                 wizEventArgs.clsCurItemGroupIns = Nothing
             Else
-                If TypeOf dgvApplySheet.CurrentRow.Tag Is LANNEVELClinicalPathway.UnitItemGroupInstance Then
+                If TypeOf dgvApplySheet.CurrentRow.Tag Is IHDClinicalPathway.UnitItemGroupInstance Then
                     wizEventArgs.clsCurItemGroup = Nothing
                     wizEventArgs.clsCurItemGroupIns = dgvApplySheet.CurrentRow.Tag
                 Else
@@ -382,7 +382,7 @@ LOOPEND:
             wizEvent.clsCurItemGroup = Nothing
             wizEvent.clsCurItemGroupIns = Nothing
         Else
-            If TypeOf dgvApplySheet.CurrentRow.Tag Is LANNEVELClinicalPathway.UnitItemGroupInstance Then
+            If TypeOf dgvApplySheet.CurrentRow.Tag Is IHDClinicalPathway.UnitItemGroupInstance Then
                 wizEvent.clsCurItemGroup = Nothing
                 wizEvent.clsCurItemGroupIns = dgvApplySheet.CurrentRow.Tag
             Else
