@@ -2,34 +2,89 @@ Imports IHDWSAccess.IHDExtended
 
 Namespace ClinicalPathWay
 ''' <summary>
-''' The host's part: the patient from the command line, CPMainForm opened on it, and its events
-''' written to standard output.
-''' Arguments: patientID visitID name sex inpNo diagnosis [admin]
+''' The host's part: the patient from the command line, then the screen it asks for, with what the
+''' screen hands back written to standard output.
+''' Arguments: patientID visitID name sex inpNo diagnosis [admin | choose deptID diagCode | evaluate]
 ''' </summary>
 Module Program
 
-    Sub Main(ByVal args As String())
-        ReDim Preserve args(6)
-        Dim stPatientInfo As New CommonLib.GlobalType.Struct_PatientInfo
-        stPatientInfo.strPatientID = args(0)
-        stPatientInfo.strName = args(2)
-        stPatientInfo.strSex = args(3)
-        Dim stVisitInfo As New CommonLib.GlobalType.Struct_VisitInfo
-        stVisitInfo.struINPVisitInfo.nVisitID = CInt(Val(args(1)))
-        stVisitInfo.struINPVisitInfo.strINP_NO = args(4)
-        stVisitInfo.struINPVisitInfo.strDiagnosis = args(5)
+    Private m_stPatientInfo As New CommonLib.GlobalType.Struct_PatientInfo
+    Private m_stVisitInfo As New CommonLib.GlobalType.Struct_VisitInfo
 
+    Sub Main(ByVal args As String())
+        ReDim Preserve args(8)
+        m_stPatientInfo.strPatientID = args(0)
+        m_stPatientInfo.strName = args(2)
+        m_stPatientInfo.strSex = args(3)
+        m_stVisitInfo.struINPVisitInfo.nVisitID = CInt(Val(args(1)))
+        m_stVisitInfo.struINPVisitInfo.strINP_NO = args(4)
+        m_stVisitInfo.struINPVisitInfo.strDiagnosis = args(5)
+
+        Select Case args(6)
+            Case "choose"
+                Application.Run(NewBindWizard(args(7), args(8)))
+            Case "evaluate"
+                Evaluate()
+            Case Else
+                Application.Run(NewMainForm(args(6) = "admin"))
+        End Select
+    End Sub
+
+    Private Function NewMainForm(ByVal bAdmin As Boolean) As CPMainForm
         Dim frmMain As New CPMainForm
         AddHandler frmMain.ClinicalPathwayItemSubmited, AddressOf CPMainForm_ItemSubmited
         AddHandler frmMain.CPStatusChanged, AddressOf CPMainForm_CPStatusChanged
-        frmMain.LoadPatientData(stPatientInfo, stVisitInfo)
+        frmMain.LoadPatientData(m_stPatientInfo, m_stVisitInfo)
         If Not String.IsNullOrEmpty(frmMain.strErr) Then Console.WriteLine(frmMain.strErr)
-        If args(6) = "admin" Then
+        If bAdmin Then
             frmMain.Open(Enum_CPFormType.CPAdmin)
         Else
             frmMain.Open(Enum_CPFormType.CPManager)
         End If
-        Application.Run(frmMain)
+        Return frmMain
+    End Function
+
+    ''' <summary>
+    ''' Two steps: choosing a pathway of the department and diagnosis, then the patient bound to it.
+    ''' Binding is the host's own work, so the choice and the end of the wizard are only written out.
+    ''' </summary>
+    Private Function NewBindWizard(ByVal strDeptID As String, ByVal strDiagCode As String) As WizardForm
+        Dim frmChoose As New CPChooseForm
+        frmChoose.strDeptID = strDeptID
+        frmChoose.strDiagCode = strDiagCode
+        Dim frmBindSuccess As New CPBindSuccessForm
+        frmBindSuccess.strPatientName = m_stPatientInfo.strName
+        frmBindSuccess.strPatientID = m_stPatientInfo.strPatientID
+        frmBindSuccess.strSex = m_stPatientInfo.strSex
+        frmBindSuccess.strVisitID = m_stVisitInfo.struINPVisitInfo.nVisitID.ToString()
+        frmBindSuccess.strInpNo = m_stVisitInfo.struINPVisitInfo.strINP_NO
+        frmBindSuccess.strDiagnosis = m_stVisitInfo.struINPVisitInfo.strDiagnosis
+
+        Dim frmWizard As New WizardForm
+        frmWizard.NaviInfoList.Add(New WizardElement With {.strTitle = "选择临床路径", .objMain = frmChoose, .bPreviousEnable = True})
+        frmWizard.NaviInfoList.Add(New WizardElement With {.strTitle = "引入临床路径", .objMain = frmBindSuccess, .bPreviousEnable = True})
+        AddHandler frmWizard.NextStepEntering, Sub(e As WizardEventArgs)
+                                                   If e.objCurFrm IsNot frmChoose OrElse frmChoose.clsPathway Is Nothing Then Exit Sub
+                                                   frmBindSuccess.strCPName = frmChoose.clsPathway.name
+                                                   Console.WriteLine("Pathway chosen: " & frmChoose.clsPathway.id & " " & frmChoose.clsPathway.name)
+                                               End Sub
+        AddHandler frmWizard.Finished, Sub(e As WizardEventArgs) Console.WriteLine("Finished")
+        Return frmWizard
+    End Function
+
+    ''' <summary>
+    ''' Evaluates the patient's pathway in progress and writes the results when the form closes.
+    ''' </summary>
+    Private Sub Evaluate()
+        Dim clsPathwayInstanceList As New PathwayInstanceList
+        CommonLib.GlobalType.IHDObject.clsClinicalPathwayAdmin.QueryPathwayInstance(m_stPatientInfo.strPatientID, m_stVisitInfo.struINPVisitInfo.nVisitID.ToString(), True, clsPathwayInstanceList)
+        Dim frmEvaluate As New CPEvaluateForm
+        If clsPathwayInstanceList.Count > 0 Then frmEvaluate.clsPathway = clsPathwayInstanceList(0).pathway
+        frmEvaluate.ShowDialog()
+        For Each clsResult As IHDClinicalPathway.EvaluationResult In frmEvaluate.EvaluateResults
+            Console.WriteLine(String.Format("EvaluateResult: {0} {1} {2}", clsResult.evalID, clsResult.result, clsResult.comments))
+        Next
+        Console.WriteLine("bIsPass: " & frmEvaluate.bIsPass.ToString())
     End Sub
 
     Private Sub CPMainForm_ItemSubmited(ByVal clsItemList As UnitItemList, ByVal clsItemGroupList As UnitItemGroupList, ByVal clsItemInsList As UnitItemInstanceList, ByVal clsItemGroupInsList As UnitItemGroupInstanceList)

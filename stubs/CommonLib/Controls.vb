@@ -18,6 +18,14 @@ Namespace CommonLib
         Public Property ButtonType() As BtnType
         Public Property DisabledColor() As Color
         Public Property HoverColor() As Color
+
+        ''' <summary>
+        ''' Draws its own face and caption, so that a caption taller than the button still shows.
+        ''' </summary>
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            ControlPaint.DrawButton(e.Graphics, ClientRectangle, If(Enabled, ButtonState.Normal, ButtonState.Inactive))
+            TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, ForeColor, DisabledColor), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+        End Sub
     End Class
 
     Public Class VicoDataGridView

@@ -58,6 +58,16 @@ Namespace VicoLib
             End Set
         End Property
 
+        ''' <summary>
+        ''' Load is raised once, as Windows Forms does, also when Mono shows an embedded form again.
+        ''' </summary>
+        Private m_bLoaded As Boolean
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            If m_bLoaded Then Return
+            m_bLoaded = True
+            MyBase.OnLoad(e)
+        End Sub
+
         Public Property MinBoxVisible() As Boolean
             Get
                 Return MinimizeBox

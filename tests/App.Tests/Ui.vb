@@ -1,0 +1,112 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests do as a user would: the sample data put back before each test, controls found by
+''' name, clicks, and modal dialogs answered while they are open.
+''' </summary>
+Public MustInherit Class UiTest
+    Implements IDisposable
+
+    Protected Shared ReadOnly DataFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ClinicalPathwayData.xml")
+    Private Shared ReadOnly SampleData As String = File.ReadAllText(DataFile)
+    Private ReadOnly m_forms As New List(Of Form)
+
+    Protected Sub New()
+        File.WriteAllText(DataFile, SampleData)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each frm As Form In m_forms
+            frm.Dispose()
+        Next
+        File.WriteAllText(DataFile, SampleData)
+    End Sub
+
+    ''' <summary>
+    ''' Shows a form as the host would and closes it after the test.
+    ''' </summary>
+    Protected Function Shown(Of T As Form)(ByVal frm As T) As T
+        m_forms.Add(frm)
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Protected Shared Function Patient(ByVal strPatientID As String, ByVal nVisitID As Integer, Optional ByVal strName As String = "张三") As KeyValuePair(Of CommonLib.GlobalType.Struct_PatientInfo, CommonLib.GlobalType.Struct_VisitInfo)
+        Dim stPatientInfo As New CommonLib.GlobalType.Struct_PatientInfo
+        stPatientInfo.strPatientID = strPatientID
+        stPatientInfo.strName = strName
+        stPatientInfo.strSex = "男"
+        Dim stVisitInfo As New CommonLib.GlobalType.Struct_VisitInfo
+        stVisitInfo.struINPVisitInfo.nVisitID = nVisitID
+        stVisitInfo.struINPVisitInfo.strINP_NO = "Z0001"
+        stVisitInfo.struINPVisitInfo.strDiagnosis = "急性阑尾炎"
+        Return New KeyValuePair(Of CommonLib.GlobalType.Struct_PatientInfo, CommonLib.GlobalType.Struct_VisitInfo)(stPatientInfo, stVisitInfo)
+    End Function
+
+    ''' <summary>
+    ''' CPMainForm loaded with the patient and opened on the pathway tab, as the start does.
+    ''' </summary>
+    Protected Function OpenPatient(ByVal strPatientID As String, ByVal nVisitID As Integer) As ClinicalPathWay.CPMainForm
+        Dim frm As New ClinicalPathWay.CPMainForm
+        Dim clsPatient = Patient(strPatientID, nVisitID)
+        frm.LoadPatientData(clsPatient.Key, clsPatient.Value)
+        frm.Open(ClinicalPathWay.CPCommonLib.Enum_CPFormType.CPManager)
+        Return Shown(frm)
+    End Function
+
+    Protected Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal strName As String) As T
+        Return CType(parent.Controls.Find(strName, True).Single(), T)
+    End Function
+
+    Protected Shared Function All(Of T As Control)(ByVal parent As Control) As List(Of T)
+        Dim lst As New List(Of T)
+        For Each ctrl As Control In parent.Controls
+            If TypeOf ctrl Is T Then lst.Add(CType(ctrl, T))
+            lst.AddRange(All(Of T)(ctrl))
+        Next
+        Return lst
+    End Function
+
+    ''' <summary>
+    ''' A mouse click on the control.
+    ''' </summary>
+    Protected Shared Sub Click(ByVal ctrl As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctrl, New Object() {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action; each modal dialog it opens is handed, in turn, to the next answer, which
+    ''' closes it as a user would.
+    ''' </summary>
+    Protected Shared Sub Answering(ByVal act As Action, ParamArray answers As Action(Of Form)())
+        Dim queAnswers As New Queue(Of Action(Of Form))(answers)
+        Dim lstSeen As New List(Of Form)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     Dim frmDialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not lstSeen.Contains(x))
+                                     If frmDialog Is Nothing OrElse queAnswers.Count = 0 Then Return
+                                     lstSeen.Add(frmDialog)
+                                     queAnswers.Dequeue()(frmDialog)
+                                 End Sub
+            tmr.Start()
+            act()
+        End Using
+        Assert.Empty(queAnswers)
+    End Sub
+
+    ''' <summary>
+    ''' A message box answered with the given button, keeping its text.
+    ''' </summary>
+    Protected Shared Function Reply(ByVal eResult As DialogResult, Optional ByVal lstTexts As List(Of String) = Nothing) As Action(Of Form)
+        Return Sub(frm As Form)
+                   If lstTexts IsNot Nothing Then lstTexts.Add(String.Join(" ", All(Of Label)(frm).Select(Function(x) x.Text)) & frm.Text)
+                   frm.DialogResult = eResult
+               End Sub
+    End Function
+
+End Class
