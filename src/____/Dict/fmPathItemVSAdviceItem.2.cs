@@ -1,16 +1,14 @@
 using System;
 using System.Data;
 using System.Windows.Forms;
-using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
 using DevExpress.XtraEditors.Repository;
 using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Base;
-using DevExpress.XtraGrid.Views.BandedGrid;
 using DevExpress.XtraGrid.Views.Grid;
-using DrSofts.Clients;
-using DrSofts.Servers;
+using QuaroLix.Clients;
+using QuaroLix.Servers;
 
 
 namespace 临床路径.Dict
@@ -66,7 +64,7 @@ namespace 临床路径.Dict
                 // success tip.
                 if (!bAutoSave)
                 {
-                    DrSofts.Clients.CommonForms.CommonFun.ShowTip("数据保存成功！");
+                    QuaroLix.Clients.CommonForms.CommonFun.ShowTipInforWithMoveForm("数据保存成功！");
                 }
             }
             catch (Exception exp)
@@ -161,16 +159,16 @@ namespace 临床路径.Dict
                 // Adds a new path step built from the focused advice item, owned by the current
                 // department and operator.
                 DataRow dr = ds.Tables["CPPathItemDict"].NewRow();
-                dr["iPathItem"] = DrSofts.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemDict");
+                dr["iPathItem"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemDict");
                 dr["iAdviceItemId"] = drSource["iAdviceItemId"];
                 dr["iAdviceTypeID"] = drSource["iAdviceTypeID"];
                 dr["iPathRunType"] = 1;
                 dr["iPathType"] = 2;
-                dr["No_Dept"] = DrSofts.Clients.Dbs.Data.CurrentDeptId;
+                dr["No_Dept"] = QuaroLix.Clients.Dbs.Data.CurrentDeptId;
                 dr["cItemCode"] = drSource["cItemCode"];
                 dr["cItemName"] = drSource["cName"];
                 dr["cInputCode"] = drSource["cInputCode"];
-                string sSpellCode = DrSofts.Clients.Commons.Common.ToChineseSpell(drSource["cName"].ToString());
+                string sSpellCode = QuaroLix.Clients.Commons.Common.ToChineseSpell(drSource["cName"].ToString());
                 // The spell code keeps at most 10 characters; a 14-character code keeps only its
                 // first 10.
                 if (sSpellCode.Length > 10) sSpellCode = sSpellCode.Substring(0, 10);
@@ -178,7 +176,7 @@ namespace 临床路径.Dict
                 dr["bValidFlag"] = 1;
                 dr["bKeyFlag"] = 0;
                 dr["dCreateDate"] = DateTime.Now;
-                dr["iCreateOpId"] = DrSofts.Clients.Dbs.Data.OPID;
+                dr["iCreateOpId"] = QuaroLix.Clients.Dbs.Data.OPID;
                 dr["iDrugDetailId"] = drSource["iDrugDetailId"];
                 ds.Tables["CPPathItemDict"].Rows.Add(dr);
                 gvCPPathItemDict.MoveLast();
@@ -243,7 +241,7 @@ namespace 临床路径.Dict
                     DataRow drSource = this.gvPubAdviceItem.GetDataRow(I);
 
                     DataRow dl = ds.Tables["CPPathItemVSAdviceItem"].NewRow();
-                    dl["iPathAdviceId"] = DrSofts.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
+                    dl["iPathAdviceId"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
                     dl["iPathItem"] = dr["iPathItem"];
                     dl["iAdviceItemId"] = drSource["iAdviceItemId"];
                     ds.Tables["CPPathItemVSAdviceItem"].Rows.Add(dl);
@@ -356,7 +354,7 @@ namespace 临床路径.Dict
                     DataRow drSource = this.gridView3.GetDataRow(I);
 
                     DataRow dl = ds.Tables["CPPathItemVSAdviceItem"].NewRow();
-                    dl["iPathAdviceId"] = DrSofts.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
+                    dl["iPathAdviceId"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
                     dl["iPathItem"] = dr["iPathItem"];
                     // Lab tests are keyed by Num, and the lab exclusion filter compares against
                     // that column.
@@ -460,7 +458,7 @@ namespace 临床路径.Dict
                     DataRow drSource = this.gridView7.GetDataRow(I);
 
                     DataRow dl = ds.Tables["CPPathItemVSAdviceItem"].NewRow();
-                    dl["iPathAdviceId"] = DrSofts.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
+                    dl["iPathAdviceId"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
                     dl["iPathItem"] = dr["iPathItem"];
                     dl["iBookId"] = drSource["iBookId"];
                     ds.Tables["CPPathItemVSAdviceItem"].Rows.Add(dl);
