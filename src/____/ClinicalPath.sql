@@ -78,6 +78,8 @@ INSERT INTO CPPathTypeDict VALUES (1, '主要诊疗工作'), (2, '重点医嘱')
 INSERT INTO pubAdviceType VALUES (1, '西药'), (2, '检验'), (3, '检查'), (4, '治疗'), (5, '护理'), (6, '文书');
 INSERT INTO DictDept VALUES (101, '普外科'), (102, '骨科'), (201, '护理部');
 INSERT INTO pubDictStaff VALUES (1, 'D001', '王明', 101, 1), (2, 'D002', '李华', 101, 1), (3, 'N001', '赵敏', 101, 2), (4, 'N002', '陈静', 101, 2);
+-- Run type 4: who may sign, by code, before an unrun row is taken back (fmCheckStaff(4, iRunOpId)).
+INSERT INTO pubDictStaff VALUES (5, 'K001', '周强', 101, 4);
 INSERT INTO DictStaff VALUES (1, '王明'), (2, '李华'), (3, '赵敏'), (4, '陈静');
 INSERT INTO CPDictPathVariation VALUES (1, '病情变化'), (2, '患者要求'), (3, '医疗原因'), (4, '系统原因');
 INSERT INTO DictDrugTyper VALUES (1, '西药'), (2, '中成药'), (3, '中草药');

@@ -21,10 +21,12 @@ namespace 临床路径
             if (form != null) Application.Run(form);
         }
 
-        static Form StartForm(string[] args)
+        internal static Form StartForm(string[] args)
         {
             switch (args.Length > 0 ? args[0] : "")
             {
+                case "doctor": return new PathRun.fmPathDoctorRun { iDiagnseId = int.Parse(args[1]) };
+                case "nurse": return new PathRun.fmPathNurseRun { iDiagnseId = int.Parse(args[1]) };
                 default:
                     return null;
             }

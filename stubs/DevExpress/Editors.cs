@@ -19,6 +19,12 @@ namespace DevExpress.XtraEditors
     /// </summary>
     public class DateEdit : DateTimePicker
     {
+        public DateEdit()
+        {
+            Format = DateTimePickerFormat.Custom;
+            CustomFormat = "yyyy-MM-dd HH:mm";
+        }
+
         public object EditValue
         {
             get { return Value; }
