@@ -27,6 +27,7 @@ namespace 临床路径
             {
                 case "doctor": return new PathRun.fmPathDoctorRun { iDiagnseId = int.Parse(args[1]) };
                 case "nurse": return new PathRun.fmPathNurseRun { iDiagnseId = int.Parse(args[1]) };
+                case "items": return new Dict.fmPathItemVSAdviceItem();
                 default:
                     return null;
             }

@@ -35,6 +35,8 @@ namespace DevExpress.XtraGrid
             Grid.BackgroundColor = SystemColors.Window;
             Grid.Click += delegate { OnClick(EventArgs.Empty); };
             Grid.DoubleClick += delegate { OnDoubleClick(EventArgs.Empty); };
+            // A click takes the keyboard focus, which Mono's grid leaves where it was.
+            Grid.MouseDown += delegate { Grid.Focus(); };
             Controls.Add(Grid);
         }
 
@@ -247,7 +249,19 @@ namespace DevExpress.XtraGrid.Views.Grid
             Follow();
             grid.DataSource = shown;
             busy = false;
+            if (shown != null) shown.ListChanged += RowAdded;
             Layout();
+        }
+
+        /// <summary>
+        /// A row that comes into an empty view takes the focus, as a view with rows always has one
+        /// focused.
+        /// </summary>
+        void RowAdded(object sender, ListChangedEventArgs e)
+        {
+            if (sender != shown || e.ListChangedType != ListChangedType.ItemAdded || grid.CurrentCell != null || grid.Rows.Count == 0) return;
+            DataGridViewCell cell = grid.Rows[0].Cells.Cast<DataGridViewCell>().FirstOrDefault(c => c.Visible);
+            if (cell != null) grid.CurrentCell = cell;
         }
 
         void SourceChanged(object sender, ListChangedEventArgs e)

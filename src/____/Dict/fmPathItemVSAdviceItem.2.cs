@@ -204,20 +204,11 @@ namespace 临床路径.Dict
             _dvvs2 = new DataView(ds.Tables["CPPathItemVSAdviceItem"]);
             _dvvs2.RowFilter = "iPathItem=" + dr["iPathItem"] + "and iBookId is not null ";
             gridControl6.DataSource = _dvvs2;
-            // Refreshes the hiding filter only for the visible tab: tab 0 is advice items, tab 2
-            // is lab tests, any other tab is document templates.
-            if (tabControl2.SelectedIndex == 2)
-            {
-                gridFilter1();
-            }
-            else if (tabControl2.SelectedIndex == 0)
-            {
-                gridFilter();
-            }
-            else
-            {
-                gridFilter2();
-            }
+            // Refreshes the hiding filter of all three tabs, so a tab shown later hides this step's
+            // links too.
+            gridFilter1();
+            gridFilter();
+            gridFilter2();
         }
 
         private void button1_Click(object sender, EventArgs e)
@@ -378,7 +369,6 @@ namespace 临床路径.Dict
             if (dr == null) return;
             _dvvs = new DataView(ds.Tables["CPPathItemVSAdviceItem"]);
             _dvvs.RowFilter = "iPathItem=" + dr["iPathItem"] + "and iLabItem is not null ";
-            gridControl4.DataSource = _dvvs;
         }
 
         /// <summary>

@@ -1,0 +1,359 @@
+using System;
+using System.Collections.Generic;
+using System.Configuration;
+using System.Data;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Runtime.ExceptionServices;
+using System.Windows.Forms;
+using DevExpress.XtraGrid;
+using QuaroLix.Clients.Commons;
+using QuaroLix.Servers;
+using Xunit;
+
+namespace 临床路径.Tests
+{
+    /// <summary>
+    /// The pathway items and their orders (items) as the start opens them, on a new copy of the seed
+    /// database, used as a user would: rows clicked, cells edited, buttons and keys pressed, grids
+    /// double-clicked and each modal dialog answered while it is open. Seed step P003 (血常规、凝血功能)
+    /// has the orders 血常规 and 凝血功能 and the lab tests 血常规 and 凝血功能 (Num 1 and 3); P002 has
+    /// the document 入院记录.
+    /// </summary>
+    public class DictTests : IDisposable
+    {
+        const BindingFlags Hidden = BindingFlags.Instance | BindingFlags.NonPublic;
+
+        public DictTests()
+        {
+            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["PathDb"]));
+            Program.CreateDatabase();
+        }
+
+        public void Dispose()
+        {
+            foreach (Form f in Application.OpenForms.Cast<Form>().ToList())
+                f.Dispose();
+        }
+
+        static Form Open(params string[] args)
+        {
+            Form f = Program.StartForm(args);
+            f.Show();
+            Application.DoEvents();
+            return f;
+        }
+
+        static DataTable Select(string sql)
+        {
+            using (PathDb db = new PathDb()) return db.ExecuteSelect(sql).Tables[0];
+        }
+
+        static string[] Column(string sql)
+        {
+            return Select(sql).Rows.Cast<DataRow>().Select(r => Convert.ToString(r[0])).ToArray();
+        }
+
+        static T Find<T>(Control parent, string name) where T : Control
+        {
+            return (T)parent.Controls.Find(name, true).Single();
+        }
+
+        static DataGridView Grid(Form f, string name)
+        {
+            return Find<GridControl>(f, name).Controls.OfType<DataGridView>().Single();
+        }
+
+        static DataRowView Row(DataGridViewRow row)
+        {
+            return (DataRowView)row.DataBoundItem;
+        }
+
+        /// <summary>
+        /// The field of each row the grid shows.
+        /// </summary>
+        static string[] Rows(Form f, string grid, string field)
+        {
+            return Grid(f, grid).Rows.Cast<DataGridViewRow>().Select(r => Convert.ToString(Row(r)[field])).ToArray();
+        }
+
+        /// <summary>
+        /// The text each row shows in its first column, as a link grid names what it links.
+        /// </summary>
+        static string[] Shown(Form f, string grid)
+        {
+            return Grid(f, grid).Rows.Cast<DataGridViewRow>().Select(r => Convert.ToString(r.Cells[0].FormattedValue)).ToArray();
+        }
+
+        static DataRowView Focused(Form f, string grid)
+        {
+            DataGridViewCell cell = Grid(f, grid).CurrentCell;
+            return cell == null ? null : Row(cell.OwningRow);
+        }
+
+        /// <summary>
+        /// A click on the row whose field holds the value; returns the cell clicked, in the column
+        /// of that field where it shows.
+        /// </summary>
+        static DataGridViewCell Click(Form f, string grid, string field, object value, string column = null)
+        {
+            DataGridView g = Grid(f, grid);
+            DataGridViewRow row = g.Rows.Cast<DataGridViewRow>().Single(r => Convert.ToString(Row(r)[field]) == Convert.ToString(value));
+            DataGridViewCell cell = row.Cells.Cast<DataGridViewCell>().First(c => column == null || c.OwningColumn.DataPropertyName == column);
+            g.CurrentCell = cell;
+            Application.DoEvents();
+            return cell;
+        }
+
+        static void DoubleClick(Form f, string grid)
+        {
+            typeof(Control).GetMethod("OnDoubleClick", Hidden).Invoke(Grid(f, grid), new object[] { EventArgs.Empty });
+            Application.DoEvents();
+        }
+
+        static void Press(Control parent, string button)
+        {
+            Find<Button>(parent, button).PerformClick();
+            Application.DoEvents();
+        }
+
+        static void Key(Form f, Keys key)
+        {
+            typeof(Control).GetMethod("OnKeyDown", Hidden).Invoke(f, new object[] { new KeyEventArgs(Keys.Alt | key) });
+            Application.DoEvents();
+        }
+
+        static void Tab(Form f, string name, int index)
+        {
+            Find<TabControl>(f, name).SelectedIndex = index;
+            Application.DoEvents();
+        }
+
+        /// <summary>
+        /// Runs the action; each modal dialog it opens goes, in turn, to the next answer. A failed
+        /// answer or a dialog beyond them is closed and fails the test once the action is done.
+        /// </summary>
+        static void Answering(Action act, params Action<Form>[] answers)
+        {
+            Queue<Action<Form>> queue = new Queue<Action<Form>>(answers);
+            List<Form> seen = Application.OpenForms.Cast<Form>().ToList();
+            Exception error = null;
+            using (Timer timer = new Timer { Interval = 50 })
+            {
+                timer.Tick += delegate
+                {
+                    Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Modal && x.Visible && !seen.Contains(x));
+                    if (dialog == null) return;
+                    seen.Add(dialog);
+                    try
+                    {
+                        if (queue.Count == 0) throw new InvalidOperationException("Unexpected dialog " + dialog.Text + " " + Message(dialog));
+                        queue.Dequeue()(dialog);
+                    }
+                    catch (Exception e)
+                    {
+                        error = error ?? e;
+                        dialog.Close();
+                    }
+                };
+                timer.Start();
+                act();
+            }
+            if (error != null) ExceptionDispatchInfo.Capture(error).Throw();
+            Assert.Empty(queue);
+        }
+
+        /// <summary>
+        /// The text of Mono's message box, which it draws itself from a field.
+        /// </summary>
+        static string Message(Form box)
+        {
+            FieldInfo text = box.GetType().GetField("msgbox_text", Hidden);
+            return text == null ? null : (string)text.GetValue(box);
+        }
+
+        static Action<Form> Reply(string text)
+        {
+            return box =>
+            {
+                Assert.Equal(text, Message(box));
+                box.Controls.OfType<Button>().First(b => b.Text == "OK").PerformClick();
+            };
+        }
+
+        /// <summary>
+        /// The menu that a click on a lookup cell opens, with its rows and the editor's other buttons.
+        /// </summary>
+        static ToolStripItem[] CellMenu(Form f, string grid, DataGridViewCell cell)
+        {
+            DataGridView g = Grid(f, grid);
+            typeof(DataGridView).GetMethod("OnCellClick", Hidden).Invoke(g, new object[] { new DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex) });
+            List<WeakReference> strips = (List<WeakReference>)typeof(ToolStripManager).GetField("toolstrips", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+            ContextMenuStrip menu = strips.Select(w => w.Target).OfType<ContextMenuStrip>().LastOrDefault(m => m.Visible);
+            return menu == null ? new ToolStripItem[0] : menu.Items.Cast<ToolStripItem>().ToArray();
+        }
+
+        [Fact]
+        public void ItemsNewRefreshDeleteSaveAndExit()
+        {
+            Form f = Open("items");
+            Assert.Equal(new[] { "P001", "P002", "P003", "P004", "P005", "P006", "P007", "P008", "P009" }, Rows(f, "gcCPPathItemDict", "cItemCode"));
+            Press(f, "btnNew");
+            DataRowView added = Focused(f, "gcCPPathItemDict");
+            Assert.Equal("101 1 1 101 1", added["cItemCode"] + " " + added["iPathRunType"] + " " + added["iPathType"] + " " + added["No_Dept"] + " " + added["iCreateOpId"]);
+            Press(f, "btnFlush");
+            Assert.DoesNotContain("101", Rows(f, "gcCPPathItemDict", "cItemCode"));
+
+            // A new item is named in its cell, which takes typing only while 编辑路径项目 is ticked.
+            Press(f, "btnNew");
+            DataGridView grid = Grid(f, "gcCPPathItemDict");
+            Assert.False(grid.BeginEdit(false));
+            Find<CheckBox>(f, "checkBox1").Checked = true;
+            Click(f, "gcCPPathItemDict", "cItemCode", "102", "cItemName");
+            Assert.True(grid.BeginEdit(false));
+            grid.EditingControl.Text = "术前准备";
+            grid.EndEdit();
+            Press(f, "btnSave");
+            Assert.Equal(new[] { "术前准备 1" }, Column("SELECT cItemName || ' ' || bValidFlag FROM CPPathItemDict WHERE iPathItem=102"));
+
+            Click(f, "gcCPPathItemDict", "cItemCode", "P008");
+            Press(f, "btnDelete");
+            Assert.DoesNotContain("P008", Rows(f, "gcCPPathItemDict", "cItemCode"));
+            Press(f, "btnSave");
+            Assert.Empty(Column("SELECT iPathItem FROM CPPathItemDict WHERE iPathItem=8"));
+            Answering(() => Press(f, "btnSave"), Reply("数据没有修改，无需保存！"));
+
+            Press(f, "btnExit");
+            Assert.True(f.IsDisposed);
+        }
+
+        [Fact]
+        public void ItemsLinkAndUnlinkOrdersLabTestsAndDocuments()
+        {
+            Form f = Open("items");
+            Click(f, "gcCPPathItemDict", "cItemCode", "P003");
+            Assert.Equal(new[] { "血常规", "凝血功能" }, Shown(f, "gridControl1"));
+            Assert.Equal(new[] { "注射用头孢呋辛钠", "甲硝唑氯化钠注射液", "腹部B超", "阑尾切除术", "一级护理", "二级护理" }, Rows(f, "gcPubAdviceItem", "cName"));
+            Click(f, "gcPubAdviceItem", "cName", "腹部B超");
+            Press(f, "button1");
+            Assert.Equal(new[] { "血常规", "凝血功能", "腹部B超" }, Shown(f, "gridControl1"));
+            Assert.DoesNotContain("腹部B超", Rows(f, "gcPubAdviceItem", "cName"));
+            Click(f, "gridControl1", "iAdviceItemId", 4);
+            Press(f, "button2");
+            Assert.Equal(new[] { "血常规", "腹部B超" }, Shown(f, "gridControl1"));
+            Assert.Contains("凝血功能", Rows(f, "gcPubAdviceItem", "cName"));
+            Press(f, "btnSave");
+            Assert.Equal(new[] { "3", "5" }, Column("SELECT iAdviceItemId FROM CPPathItemVSAdviceItem WHERE iPathItem=3 AND iAdviceItemId IS NOT NULL ORDER BY 1"));
+
+            // A double-click links or unlinks and saves at once; the unlinked test is the one clicked.
+            Tab(f, "tabControl2", 2);
+            Click(f, "gridControl3", "TestClassName", "肝肾功能");
+            DoubleClick(f, "gridControl3");
+            Assert.Equal(new[] { "血常规", "凝血功能", "肝肾功能" }, Shown(f, "gridControl4"));
+            Click(f, "gridControl4", "iLabItem", 3);
+            DoubleClick(f, "gridControl4");
+            Assert.Equal(new[] { "血常规", "肝肾功能" }, Shown(f, "gridControl4"));
+            Assert.Equal(new[] { "尿常规", "凝血功能" }, Rows(f, "gridControl3", "TestClassName"));
+            Assert.Equal(new[] { "1", "4" }, Column("SELECT iLabItem FROM CPPathItemVSAdviceItem WHERE iPathItem=3 AND iLabItem IS NOT NULL ORDER BY 1"));
+
+            Tab(f, "tabControl2", 1);
+            Click(f, "gridControl7", "cName", "手术记录");
+            Press(f, "button8");
+            Click(f, "gridControl7", "cName", "首次病程记录");
+            DoubleClick(f, "gridControl7");
+            Assert.Equal(new[] { "手术记录", "首次病程记录" }, Shown(f, "gridControl6"));
+            Assert.Equal(new[] { "入院记录", "出院小结" }, Rows(f, "gridControl7", "cName"));
+            Click(f, "gridControl6", "iBookId", 3);
+            Press(f, "button7");
+            Press(f, "btnSave");
+            Assert.Equal(new[] { "2" }, Column("SELECT iBookId FROM CPPathItemVSAdviceItem WHERE iPathItem=3 AND iBookId IS NOT NULL"));
+        }
+
+        [Fact]
+        public void ItemMadeFromAnOrderByDoubleClick()
+        {
+            Form f = Open("items");
+            Click(f, "gcPubAdviceItem", "cName", "甲硝唑氯化钠注射液");
+            DoubleClick(f, "gcCPPathItemDict");
+            DataRowView made = Focused(f, "gcCPPathItemDict");
+            Assert.Equal("101 Y002 甲硝唑氯化钠注射液 JXZ 2 1 2", made["iPathItem"] + " " + made["cItemCode"] + " " + made["cItemName"] + " " + made["cInputCode"] + " " + made["iAdviceItemId"] + " " + made["iAdviceTypeID"] + " " + made["iPathType"]);
+            Assert.Equal(Common.ToChineseSpell("甲硝唑氯化钠注射液"), made["cSpellCode"]);
+            Press(f, "btnSave");
+            Assert.Equal(new[] { "甲硝唑氯化钠注射液 2 2 101" }, Column("SELECT cItemName || ' ' || iDrugDetailId || ' ' || iPathType || ' ' || No_Dept FROM CPPathItemDict WHERE iPathItem=101"));
+        }
+
+        [Fact]
+        public void ItemsDepartmentPickedInItsDialog()
+        {
+            Form f = Open("items");
+            Find<CheckBox>(f, "checkBox1").Checked = true;
+            DataGridViewCell dept = Click(f, "gcCPPathItemDict", "cItemCode", "P002", "No_Dept");
+            Answering(() => CellMenu(f, "gcCPPathItemDict", dept).Single(i => i.Text == "...").PerformClick(), dialog =>
+            {
+                ListBox list = Find<ListBox>(dialog, "lstDept");
+                Assert.Equal(new[] { "普外科", "骨科", "护理部" }, list.Items.Cast<object>().Select(list.GetItemText).ToArray());
+                list.SelectedIndex = 1;
+                Press(dialog, "btnOK");
+            });
+            Assert.Equal("骨科", dept.FormattedValue);
+            Answering(() => CellMenu(f, "gcCPPathItemDict", dept).Single(i => i.Text == "...").PerformClick(), dialog =>
+            {
+                Find<ListBox>(dialog, "lstDept").SelectedIndex = 2;
+                Press(dialog, "btnCancel");
+            });
+            Assert.Equal("骨科", dept.FormattedValue);
+            Press(f, "btnSave");
+            Assert.Equal(new[] { "102" }, Column("SELECT No_Dept FROM CPPathItemDict WHERE iPathItem=2"));
+        }
+
+        [Fact]
+        public void ItemsAltShortcuts()
+        {
+            Form f = Open("items");
+            Key(f, Keys.N);
+            Key(f, Keys.D);
+            Assert.Equal(9, Grid(f, "gcCPPathItemDict").Rows.Count);
+            Key(f, Keys.N);
+            Key(f, Keys.S);
+            Assert.Equal(new[] { "102" }, Column("SELECT cItemCode FROM CPPathItemDict WHERE iPathItem > 100"));
+            Click(f, "gcCPPathItemDict", "cItemCode", "P001");
+            Key(f, Keys.D);
+            Key(f, Keys.R);
+            Assert.Contains("P001", Rows(f, "gcCPPathItemDict", "cItemCode"));
+            Answering(() => Key(f, Keys.S), Reply("数据没有修改，无需保存！"));
+            Key(f, Keys.Q);
+            Assert.True(f.IsDisposed);
+        }
+
+        /// <summary>
+        /// Whichever tab shows, each list hides what the focused step links of its kind, and each
+        /// link grid shows just that, also on the tabs not shown when the step took the focus.
+        /// </summary>
+        [Fact]
+        public void ItemsListsHideTheFocusedStepsLinksOnEveryTab()
+        {
+            Form f = Open("items");
+            var tabs = new[] { new { Kind = "iAdviceItemId", List = "gcPubAdviceItem", Key = "iAdviceItemId", Links = "gridControl1", Catalog = "pubAdviceItem" },
+                new { Kind = "iBookId", List = "gridControl7", Key = "iBookId", Links = "gridControl6", Catalog = "HRDictBook" },
+                new { Kind = "iLabItem", List = "gridControl3", Key = "Num", Links = "gridControl4", Catalog = "pubDictLabItem" } };
+            foreach (string step in Column("SELECT iPathItem FROM CPPathItemDict"))
+            {
+                Tab(f, "tabControl2", 0);
+                Click(f, "gcCPPathItemDict", "iPathItem", step);
+                for (int i = 0; i < tabs.Length; i++)
+                {
+                    Tab(f, "tabControl2", i);
+                    string[] linked = Column("SELECT " + tabs[i].Kind + " FROM CPPathItemVSAdviceItem WHERE iPathItem=" + step + " AND " + tabs[i].Kind + " IS NOT NULL");
+                    Assert.Equal(linked, Rows(f, tabs[i].Links, tabs[i].Kind));
+                    Assert.Equal(Column("SELECT " + tabs[i].Key + " FROM " + tabs[i].Catalog).Except(linked), Rows(f, tabs[i].List, tabs[i].Key));
+                }
+            }
+
+            // With no step shown there is none to link to.
+            Tab(f, "tabControl2", 0);
+            Find<TextBox>(f, "textBoxFilter1").Text = "无此项目";
+            Answering(() => Press(f, "button1"), Reply("请指定路径可执行项目"));
+        }
+    }
+}
