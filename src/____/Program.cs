@@ -28,6 +28,13 @@ namespace 临床路径
                 case "doctor": return new PathRun.fmPathDoctorRun { iDiagnseId = int.Parse(args[1]) };
                 case "nurse": return new PathRun.fmPathNurseRun { iDiagnseId = int.Parse(args[1]) };
                 case "items": return new Dict.fmPathItemVSAdviceItem();
+                case "drugs":
+                    {
+                        DataRow dr;
+                        int id = int.Parse(args[1]);
+                        DataSet ds = PathTimes(id, out dr);
+                        return new Dict.fmzPathDictAddItems(id, ds, dr);
+                    }
                 default:
                     return null;
             }

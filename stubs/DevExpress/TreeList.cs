@@ -65,7 +65,8 @@ namespace DevExpress.XtraTreeList
         }
 
         /// <summary>
-        /// A row whose parent is itself or not among the rows is a root. The focus stays on its row.
+        /// A row whose parent is itself or not among the rows is a root; all nodes show expanded. The
+        /// focus stays on its row.
         /// </summary>
         void Fill()
         {
@@ -90,6 +91,7 @@ namespace DevExpress.XtraTreeList
                 else Nodes.Add(node);
             }
             EndUpdate();
+            ExpandAll();
             SelectedNode = all.FirstOrDefault(n => ((DataRowView)n.Tag).Row == focused) ?? (Nodes.Count > 0 ? Nodes[0] : null);
         }
 

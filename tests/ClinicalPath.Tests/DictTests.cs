@@ -355,5 +355,157 @@ namespace 临床路径.Tests
             Find<TextBox>(f, "textBoxFilter1").Text = "无此项目";
             Answering(() => Press(f, "button1"), Reply("请指定路径可执行项目"));
         }
+
+        /// <summary>
+        /// The details tree: each drug's name, its group's drugs indented under the group's first.
+        /// </summary>
+        static string[] Tree(Form f)
+        {
+            List<string> names = new List<string>();
+            Action<TreeNodeCollection, string> walk = null;
+            walk = (nodes, indent) =>
+            {
+                foreach (TreeNode n in nodes)
+                {
+                    names.Add(indent + ((DataRowView)n.Tag)["DrAdviceName"]);
+                    walk(n.Nodes, indent + "  ");
+                }
+            };
+            walk(Find<TreeView>(f, "treeList2").Nodes, "");
+            return names.ToArray();
+        }
+
+        /// <summary>
+        /// A click on the drug's last node.
+        /// </summary>
+        static void Node(Form f, string drug)
+        {
+            TreeView tree = Find<TreeView>(f, "treeList2");
+            Func<TreeNodeCollection, IEnumerable<TreeNode>> all = null;
+            all = nodes => nodes.Cast<TreeNode>().SelectMany(n => new[] { n }.Concat(all(n.Nodes)));
+            tree.SelectedNode = all(tree.Nodes).Last(n => ((DataRowView)n.Tag)["DrAdviceName"].Equals(drug));
+            Application.DoEvents();
+        }
+
+        /// <summary>
+        /// Selects the drugs of the catalogue, as a click on the first and a shift-click on the last do.
+        /// </summary>
+        static void Drugs(Form f, params string[] drugs)
+        {
+            DataGridView g = Grid(f, "gridControl4");
+            Click(f, "gridControl4", "zm", drugs[0]);
+            foreach (DataGridViewRow r in g.Rows)
+                r.Selected = drugs.Contains(Convert.ToString(Row(r)["zm"]));
+        }
+
+        /// <summary>
+        /// Pathway 1 on its second stage (住院第2天), whose order 术前抗菌药物 has the group 注射用头孢呋辛钠
+        /// with 0.9%氯化钠注射液 and whose order 术后观察切口 has no 长/临 type yet.
+        /// </summary>
+        static Form Drugs()
+        {
+            Form f = Open("drugs", "1");
+            Tab(f, "tabControl1", 1);
+            return f;
+        }
+
+        [Fact]
+        public void DrugsShowThePathwayAndOneTabPerStage()
+        {
+            Form f = Open("drugs", "1");
+            Assert.Equal("急性单纯性阑尾炎临床路径 急性单纯性阑尾炎（K35.902）", Find<TextBox>(f, "txtcPathName").Text + " " + Find<TextBox>(f, "txtcICDName").Text);
+            Assert.Equal(new[] { "住院第1天", "住院第2天（手术日）", "住院第3天（术后第1天）", "住院第4-5天（出院日）" }, Find<TabControl>(f, "tabControl1").TabPages.Cast<TabPage>().Select(p => p.Text).ToArray());
+            Assert.Equal(new[] { "药品" }, Find<TabControl>(f, "tabControl2").TabPages.Cast<TabPage>().Select(p => p.Text).ToArray());
+            Assert.Equal(new[] { "询问病史及体格检查", "完成入院记录", "血常规、凝血功能", "一级护理" }, Rows(f, "gridControl1", "cItemName"));
+            Tab(f, "tabControl1", 3);
+            Assert.Equal(new[] { "完成出院小结", "出院宣教" }, Rows(f, "gridControl1", "cItemName"));
+        }
+
+        [Fact]
+        public void DrugsOrdersOfAStageGroupedByType()
+        {
+            Form f = Drugs();
+            Assert.Equal(new[] { "阑尾切除术", "术前抗菌药物", "一级护理", "术后观察切口" }, Rows(f, "gridControl1", "cItemName"));
+            Assert.Equal(new[] { "主要诊疗工作", "重点医嘱", "主要护理工作", "" }, Shown(f, "gridControl1"));
+        }
+
+        [Fact]
+        public void DrugsDetailsTreeOfTheFocusedOrder()
+        {
+            Form f = Drugs();
+            Click(f, "gridControl1", "cItemName", "术前抗菌药物");
+            Assert.Equal(new[] { "注射用头孢呋辛钠", "  0.9%氯化钠注射液" }, Tree(f));
+            Click(f, "gridControl1", "cItemName", "阑尾切除术");
+            Assert.Empty(Tree(f));
+        }
+
+        /// <summary>
+        /// The order needs its 长/临 type; then the drugs selected become its details, one group.
+        /// </summary>
+        [Fact]
+        public void DrugsAddedAsDetailsOfTheOrder()
+        {
+            Form f = Drugs();
+            DataGridViewCell type = Click(f, "gridControl1", "cItemName", "术后观察切口", "DrAdviceType");
+            Drugs(f, "甲硝唑氯化钠注射液", "0.9%氯化钠注射液");
+            Answering(() => Press(f, "button1"), Reply("请先选择医嘱长期临时"));
+            Assert.Empty(Tree(f));
+            CellMenu(f, "gridControl1", type).Single(i => i.Text == "长").PerformClick();
+            Drugs(f, "甲硝唑氯化钠注射液", "0.9%氯化钠注射液");
+            Press(f, "button1");
+            Assert.Equal(new[] { "甲硝唑氯化钠注射液", "  0.9%氯化钠注射液" }, Tree(f));
+            Answering(() => Press(f, "bt_save"), Reply("数据保存成功！"));
+            Assert.Equal(new[] { "101 8 101 1 2 甲硝唑氯化钠注射液 100ml:0.5g 0.5 g 1", "102 8 101 1 3 0.9%氯化钠注射液 100ml 100 ml 1" },
+                Column("SELECT iItemDetailId || ' ' || iPathAdvice || ' ' || Parent || ' ' || DrAdviceType || ' ' || CorNo_Item || ' ' || DrAdviceName || ' ' || cDgspecification || ' ' || jlxs || ' ' || DosageUnit || ' ' || iDrugTyper FROM CPPathItemDetails WHERE iPathAdvice=8"));
+            Assert.Equal(new[] { "1" }, Column("SELECT DrAdviceType FROM CPDictPathItem WHERE iPathAdvice=8"));
+        }
+
+        /// <summary>
+        /// A new group starts with the next drug, 加入组 adds to the focused drug's group, and a group's
+        /// first drug goes only after the rest; a double-click deletes too.
+        /// </summary>
+        [Fact]
+        public void DrugsGroupsAndDeletes()
+        {
+            Form f = Drugs();
+            Click(f, "gridControl1", "cItemName", "术前抗菌药物");
+            Drugs(f, "甲硝唑氯化钠注射液");
+            Press(f, "button1");
+            Drugs(f, "盐酸哌替啶注射液");
+            Press(f, "button1");
+            Press(f, "button3");
+            Drugs(f, "注射用头孢呋辛钠");
+            Press(f, "button1");
+            Node(f, "0.9%氯化钠注射液");
+            Press(f, "button4");
+            Drugs(f, "盐酸哌替啶注射液");
+            Press(f, "button1");
+            Assert.Equal(new[] { "注射用头孢呋辛钠", "  0.9%氯化钠注射液", "  盐酸哌替啶注射液", "甲硝唑氯化钠注射液", "  盐酸哌替啶注射液", "注射用头孢呋辛钠" }, Tree(f));
+
+            Node(f, "甲硝唑氯化钠注射液");
+            Press(f, "button2");
+            Assert.Contains(Application.OpenForms.Cast<Form>(), t => t.Text == "提示" && t.Controls.Cast<Control>().Any(c => c.Text == "请先删除子医嘱！"));
+            Node(f, "0.9%氯化钠注射液");
+            Press(f, "button2");
+            Node(f, "注射用头孢呋辛钠");
+            typeof(Control).GetMethod("OnDoubleClick", Hidden).Invoke(Find<TreeView>(f, "treeList2"), new object[] { EventArgs.Empty });
+            Assert.Equal(new[] { "注射用头孢呋辛钠", "  盐酸哌替啶注射液", "甲硝唑氯化钠注射液", "  盐酸哌替啶注射液" }, Tree(f));
+            Answering(() => Press(f, "bt_save"), Reply("数据保存成功！"));
+            Assert.Equal(new[] { "1 1", "101 101", "102 101", "104 1" }, Column("SELECT iItemDetailId || ' ' || Parent FROM CPPathItemDetails WHERE iPathAdvice=5 ORDER BY iItemDetailId"));
+        }
+
+        [Fact]
+        public void DrugsSaveAndShortcuts()
+        {
+            Form f = Drugs();
+            Answering(() => Key(f, Keys.S), Reply("数据没有修改，无需保存！"));
+            Click(f, "gridControl1", "cItemName", "阑尾切除术");
+            Drugs(f, "盐酸哌替啶注射液");
+            Press(f, "button1");
+            Answering(() => Key(f, Keys.S), Reply("数据保存成功！"));
+            Assert.Equal(new[] { "盐酸哌替啶注射液" }, Column("SELECT DrAdviceName FROM CPPathItemDetails WHERE iPathAdvice=6"));
+            Key(f, Keys.Q);
+            Assert.True(f.IsDisposed);
+        }
     }
 }

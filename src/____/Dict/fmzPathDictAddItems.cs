@@ -20,6 +20,10 @@ namespace 临床路径.Dict
         private bool IsNewgourp = false;
         private int gourpid = 0;
         private DataSet dsPathItems = new DataSet();
+        private int _iClinicPath;
+        private DataSet _dsPathTime;
+        private DataRow _drPath;
+        private DataView _dvvs;
         public fmzPathDictAddItems()
         {
             this.InitializeComponent();
