@@ -127,7 +127,7 @@ Public Class CPMainForm
     End Sub
 
     Public Function ExitPath(ByVal strPatientID As String) As Boolean
-        m_CPManagerForm.ExitPath(strPatientID)
+        Return m_CPManagerForm.ExitPath(strPatientID)
     End Function
 
     Public Sub RefreshClinicalPathWay(ByVal clsItemInsList As IHDWSAccess.IHDExtended.UnitItemInstanceList)

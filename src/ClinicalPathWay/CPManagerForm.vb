@@ -78,7 +78,7 @@ Public Class CPManagerForm
 
     Public Function ExitPath(ByVal strPatientID As String) As Boolean
         '出组
-        m_frmCPContent.ExitPath(strPatientID)
+        Return m_frmCPContent.ExitPath(strPatientID)
     End Function
 
     Public Sub RefreshClinicalPathWay(ByVal clsItemInsList As IHDWSAccess.IHDExtended.UnitItemInstanceList)

@@ -11,7 +11,7 @@ Public MustInherit Class UiTest
     Implements IDisposable
 
     Protected Shared ReadOnly DataFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ClinicalPathwayData.xml")
-    Private Shared ReadOnly SampleData As String = File.ReadAllText(DataFile)
+    Private Shared ReadOnly SampleData As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData.xml"))
     Private ReadOnly m_forms As New List(Of Form)
 
     Protected Sub New()
@@ -81,30 +81,48 @@ Public MustInherit Class UiTest
 
     ''' <summary>
     ''' Runs the action; each modal dialog it opens is handed, in turn, to the next answer, which
-    ''' closes it as a user would.
+    ''' closes it as a user would. An answer runs outside the timer's tick, so that a dialog it opens
+    ''' in turn is answered too. A dialog beyond the answers, or a failing answer, is cancelled and
+    ''' fails the test.
     ''' </summary>
     Protected Shared Sub Answering(ByVal act As Action, ParamArray answers As Action(Of Form)())
         Dim queAnswers As New Queue(Of Action(Of Form))(answers)
         Dim lstSeen As New List(Of Form)
+        Dim lstFaults As New List(Of String)
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
                                      Dim frmDialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not lstSeen.Contains(x))
-                                     If frmDialog Is Nothing OrElse queAnswers.Count = 0 Then Return
+                                     If frmDialog Is Nothing Then Return
                                      lstSeen.Add(frmDialog)
-                                     queAnswers.Dequeue()(frmDialog)
+                                     If queAnswers.Count = 0 Then
+                                         lstFaults.Add("unexpected dialog " & frmDialog.GetType().Name)
+                                         frmDialog.DialogResult = DialogResult.Cancel
+                                         Return
+                                     End If
+                                     Dim answer As Action(Of Form) = queAnswers.Dequeue()
+                                     frmDialog.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Try
+                                                                                     answer(frmDialog)
+                                                                                 Catch ex As Exception
+                                                                                     lstFaults.Add(ex.ToString())
+                                                                                     frmDialog.DialogResult = DialogResult.Cancel
+                                                                                 End Try
+                                                                             End Sub))
                                  End Sub
             tmr.Start()
             act()
         End Using
+        Assert.Empty(lstFaults)
         Assert.Empty(queAnswers)
     End Sub
 
     ''' <summary>
-    ''' A message box answered with the given button, keeping its text.
+    ''' A message box answered with the given button, keeping its text (which Mono's message box
+    ''' draws itself, from a field).
     ''' </summary>
     Protected Shared Function Reply(ByVal eResult As DialogResult, Optional ByVal lstTexts As List(Of String) = Nothing) As Action(Of Form)
         Return Sub(frm As Form)
-                   If lstTexts IsNot Nothing Then lstTexts.Add(String.Join(" ", All(Of Label)(frm).Select(Function(x) x.Text)) & frm.Text)
+                   If lstTexts IsNot Nothing Then lstTexts.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
                    frm.DialogResult = eResult
                End Sub
     End Function
