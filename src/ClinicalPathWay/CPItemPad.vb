@@ -76,6 +76,7 @@ Public Class CPItemPad
                 clsCPItem.bAnimateMouseHover = _bAnimateMouseHover
                 clsCPItem.StaticForeColor = _StaticForeColor
                 clsCPItem.nMaxWidth = _nItemMaxWidth
+                clsCPItem.bShowGroupInfo = True
 
                 ' The wrap test below reads Width and Height after BindDataSource, so it uses the
                 ' item's size as bound.
@@ -119,6 +120,7 @@ Public Class CPItemPad
                 clsItem.bAnimateMouseHover = _bAnimateMouseHover
                 clsItem.StaticForeColor = _StaticForeColor
                 clsItem.nMaxWidth = _nItemMaxWidth
+                clsItem.bShowGroupInfo = True
 
                 clsItem.BindDataSource(_clsItemGroupList.Item(i), Nothing)
 

@@ -13,13 +13,7 @@ Module Program
 
     Sub Main(ByVal args As String())
         ReDim Preserve args(8)
-        m_stPatientInfo.strPatientID = args(0)
-        m_stPatientInfo.strName = args(2)
-        m_stPatientInfo.strSex = args(3)
-        m_stVisitInfo.struINPVisitInfo.nVisitID = CInt(Val(args(1)))
-        m_stVisitInfo.struINPVisitInfo.strINP_NO = args(4)
-        m_stVisitInfo.struINPVisitInfo.strDiagnosis = args(5)
-
+        ReadPatient(args)
         Select Case args(6)
             Case "choose"
                 Application.Run(NewBindWizard(args(7), args(8)))
@@ -30,7 +24,16 @@ Module Program
         End Select
     End Sub
 
-    Private Function NewMainForm(ByVal bAdmin As Boolean) As CPMainForm
+    Friend Sub ReadPatient(ByVal args As String())
+        m_stPatientInfo.strPatientID = args(0)
+        m_stPatientInfo.strName = args(2)
+        m_stPatientInfo.strSex = args(3)
+        m_stVisitInfo.struINPVisitInfo.nVisitID = CInt(Val(args(1)))
+        m_stVisitInfo.struINPVisitInfo.strINP_NO = args(4)
+        m_stVisitInfo.struINPVisitInfo.strDiagnosis = args(5)
+    End Sub
+
+    Friend Function NewMainForm(ByVal bAdmin As Boolean) As CPMainForm
         Dim frmMain As New CPMainForm
         AddHandler frmMain.ClinicalPathwayItemSubmited, AddressOf CPMainForm_ItemSubmited
         AddHandler frmMain.CPStatusChanged, AddressOf CPMainForm_CPStatusChanged
@@ -48,7 +51,7 @@ Module Program
     ''' Two steps: choosing a pathway of the department and diagnosis, then the patient bound to it.
     ''' Binding is the host's own work, so the choice and the end of the wizard are only written out.
     ''' </summary>
-    Private Function NewBindWizard(ByVal strDeptID As String, ByVal strDiagCode As String) As WizardForm
+    Friend Function NewBindWizard(ByVal strDeptID As String, ByVal strDiagCode As String) As WizardForm
         Dim frmChoose As New CPChooseForm
         frmChoose.strDeptID = strDeptID
         frmChoose.strDiagCode = strDiagCode
@@ -73,13 +76,21 @@ Module Program
     End Function
 
     ''' <summary>
-    ''' Evaluates the patient's pathway in progress and writes the results when the form closes.
+    ''' The evaluation of the patient's pathway in progress.
     ''' </summary>
-    Private Sub Evaluate()
+    Friend Function NewEvaluateForm() As CPEvaluateForm
         Dim clsPathwayInstanceList As New PathwayInstanceList
         CommonLib.GlobalType.IHDObject.clsClinicalPathwayAdmin.QueryPathwayInstance(m_stPatientInfo.strPatientID, m_stVisitInfo.struINPVisitInfo.nVisitID.ToString(), True, clsPathwayInstanceList)
         Dim frmEvaluate As New CPEvaluateForm
         If clsPathwayInstanceList.Count > 0 Then frmEvaluate.clsPathway = clsPathwayInstanceList(0).pathway
+        Return frmEvaluate
+    End Function
+
+    ''' <summary>
+    ''' Writes the results when the evaluation closes.
+    ''' </summary>
+    Private Sub Evaluate()
+        Dim frmEvaluate As CPEvaluateForm = NewEvaluateForm()
         frmEvaluate.ShowDialog()
         For Each clsResult As IHDClinicalPathway.EvaluationResult In frmEvaluate.EvaluateResults
             Console.WriteLine(String.Format("EvaluateResult: {0} {1} {2}", clsResult.evalID, clsResult.result, clsResult.comments))

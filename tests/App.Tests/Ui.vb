@@ -35,31 +35,16 @@ Public MustInherit Class UiTest
         Return frm
     End Function
 
-    Protected Shared Function Patient(ByVal strPatientID As String, ByVal nVisitID As Integer, Optional ByVal strName As String = "张三") As KeyValuePair(Of CommonLib.GlobalType.Struct_PatientInfo, CommonLib.GlobalType.Struct_VisitInfo)
-        Dim stPatientInfo As New CommonLib.GlobalType.Struct_PatientInfo
-        stPatientInfo.strPatientID = strPatientID
-        stPatientInfo.strName = strName
-        stPatientInfo.strSex = "男"
-        Dim stVisitInfo As New CommonLib.GlobalType.Struct_VisitInfo
-        stVisitInfo.struINPVisitInfo.nVisitID = nVisitID
-        stVisitInfo.struINPVisitInfo.strINP_NO = "Z0001"
-        stVisitInfo.struINPVisitInfo.strDiagnosis = "急性阑尾炎"
-        Return New KeyValuePair(Of CommonLib.GlobalType.Struct_PatientInfo, CommonLib.GlobalType.Struct_VisitInfo)(stPatientInfo, stVisitInfo)
-    End Function
-
     ''' <summary>
-    ''' CPMainForm loaded with the patient and opened on the pathway tab, as the start does.
+    ''' CPMainForm for a patient of the sample data, as the start opens it.
     ''' </summary>
-    Protected Function OpenPatient(ByVal strPatientID As String, ByVal nVisitID As Integer) As ClinicalPathWay.CPMainForm
-        Dim frm As New ClinicalPathWay.CPMainForm
-        Dim clsPatient = Patient(strPatientID, nVisitID)
-        frm.LoadPatientData(clsPatient.Key, clsPatient.Value)
-        frm.Open(ClinicalPathWay.CPCommonLib.Enum_CPFormType.CPManager)
-        Return Shown(frm)
+    Protected Function OpenPatient(ByVal strPatientID As String, ByVal nVisitID As Integer, Optional ByVal bAdmin As Boolean = False) As ClinicalPathWay.CPMainForm
+        ClinicalPathWay.Program.ReadPatient({strPatientID, nVisitID.ToString(), "张三", "男", "Z0001", "急性阑尾炎"})
+        Return Shown(ClinicalPathWay.Program.NewMainForm(bAdmin))
     End Function
 
     Protected Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal strName As String) As T
-        Return CType(parent.Controls.Find(strName, True).Single(), T)
+        Return parent.Controls.Find(strName, True).OfType(Of T)().Single()
     End Function
 
     Protected Shared Function All(Of T As Control)(ByVal parent As Control) As List(Of T)
