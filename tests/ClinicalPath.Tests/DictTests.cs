@@ -1,11 +1,8 @@
 using System;
 using System.Collections.Generic;
-using System.Configuration;
 using System.Data;
-using System.IO;
 using System.Linq;
 using System.Reflection;
-using System.Runtime.ExceptionServices;
 using System.Windows.Forms;
 using DevExpress.XtraGrid;
 using QuaroLix.Clients.Commons;
@@ -21,21 +18,9 @@ namespace 临床路径.Tests
     /// has the orders 血常规 and 凝血功能 and the lab tests 血常规 and 凝血功能 (Num 1 and 3); P002 has
     /// the document 入院记录.
     /// </summary>
-    public class DictTests : IDisposable
+    public class DictTests : FormTest
     {
         const BindingFlags Hidden = BindingFlags.Instance | BindingFlags.NonPublic;
-
-        public DictTests()
-        {
-            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["PathDb"]));
-            Program.CreateDatabase();
-        }
-
-        public void Dispose()
-        {
-            foreach (Form f in Application.OpenForms.Cast<Form>().ToList())
-                f.Dispose();
-        }
 
         static Form Open(params string[] args)
         {
@@ -45,19 +30,9 @@ namespace 临床路径.Tests
             return f;
         }
 
-        static DataTable Select(string sql)
-        {
-            using (PathDb db = new PathDb()) return db.ExecuteSelect(sql).Tables[0];
-        }
-
         static string[] Column(string sql)
         {
             return Select(sql).Rows.Cast<DataRow>().Select(r => Convert.ToString(r[0])).ToArray();
-        }
-
-        static T Find<T>(Control parent, string name) where T : Control
-        {
-            return (T)parent.Controls.Find(name, true).Single();
         }
 
         static DataGridView Grid(Form f, string name)
@@ -112,12 +87,6 @@ namespace 临床路径.Tests
             Application.DoEvents();
         }
 
-        static void Press(Control parent, string button)
-        {
-            Find<Button>(parent, button).PerformClick();
-            Application.DoEvents();
-        }
-
         static void Key(Form f, Keys key)
         {
             typeof(Control).GetMethod("OnKeyDown", Hidden).Invoke(f, new object[] { new KeyEventArgs(Keys.Alt | key) });
@@ -128,58 +97,6 @@ namespace 临床路径.Tests
         {
             Find<TabControl>(f, name).SelectedIndex = index;
             Application.DoEvents();
-        }
-
-        /// <summary>
-        /// Runs the action; each modal dialog it opens goes, in turn, to the next answer. A failed
-        /// answer or a dialog beyond them is closed and fails the test once the action is done.
-        /// </summary>
-        static void Answering(Action act, params Action<Form>[] answers)
-        {
-            Queue<Action<Form>> queue = new Queue<Action<Form>>(answers);
-            List<Form> seen = Application.OpenForms.Cast<Form>().ToList();
-            Exception error = null;
-            using (Timer timer = new Timer { Interval = 50 })
-            {
-                timer.Tick += delegate
-                {
-                    Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Modal && x.Visible && !seen.Contains(x));
-                    if (dialog == null) return;
-                    seen.Add(dialog);
-                    try
-                    {
-                        if (queue.Count == 0) throw new InvalidOperationException("Unexpected dialog " + dialog.Text + " " + Message(dialog));
-                        queue.Dequeue()(dialog);
-                    }
-                    catch (Exception e)
-                    {
-                        error = error ?? e;
-                        dialog.Close();
-                    }
-                };
-                timer.Start();
-                act();
-            }
-            if (error != null) ExceptionDispatchInfo.Capture(error).Throw();
-            Assert.Empty(queue);
-        }
-
-        /// <summary>
-        /// The text of Mono's message box, which it draws itself from a field.
-        /// </summary>
-        static string Message(Form box)
-        {
-            FieldInfo text = box.GetType().GetField("msgbox_text", Hidden);
-            return text == null ? null : (string)text.GetValue(box);
-        }
-
-        static Action<Form> Reply(string text)
-        {
-            return box =>
-            {
-                Assert.Equal(text, Message(box));
-                box.Controls.OfType<Button>().First(b => b.Text == "OK").PerformClick();
-            };
         }
 
         /// <summary>

@@ -1,11 +1,8 @@
 using System;
 using System.Collections.Generic;
-using System.Configuration;
 using System.Data;
-using System.IO;
 using System.Linq;
 using System.Reflection;
-using System.Runtime.ExceptionServices;
 using System.Threading;
 using System.Windows.Forms;
 using DevExpress.XtraGrid;
@@ -13,8 +10,6 @@ using QuaroLix.Servers;
 using Xunit;
 using 临床路径.Dict;
 using 临床路径.PathRun;
-
-[assembly: CollectionBehavior(DisableTestParallelization = true)]
 
 namespace 临床路径.Tests
 {
@@ -24,26 +19,10 @@ namespace 临床路径.Tests
     /// dialog answered while it is open. Patient 1001 is on stage 12 (住院第2天), whose rows are
     /// 一级护理 and 术后观察切口 (nurse), 术前抗菌药物 and the key item 阑尾切除术 (doctor).
     /// </summary>
-    public class PathRunTests : IDisposable
+    public class PathRunTests : FormTest
     {
         static readonly string[] Stages = { "住院第1天", "住院第2天（手术日）", "住院第3天（术后第1天）", "住院第4-5天（出院日）" };
 
-        public PathRunTests()
-        {
-            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["PathDb"]));
-            Program.CreateDatabase();
-        }
-
-        public void Dispose()
-        {
-            foreach (Form f in Application.OpenForms.Cast<Form>().ToList())
-                f.Dispose();
-        }
-
-        /// <summary>
-        /// The form the start opens for the patient, shown; the tips are switched off first unless
-        /// a test wants them.
-        /// </summary>
         static Form Open(string form, int patient, bool tips = false)
         {
             if (!tips) Sql("UPDATE pubSystemSet SET cValue='0'");
@@ -58,11 +37,6 @@ namespace 临床路径.Tests
             using (PathDb db = new PathDb()) db.ExecuteSqlCmd(sql);
         }
 
-        static DataTable Select(string sql)
-        {
-            using (PathDb db = new PathDb()) return db.ExecuteSelect(sql).Tables[0];
-        }
-
         static DataRow Run(int iPathRun)
         {
             return Select("SELECT * FROM CPClinicPathRun WHERE iPathRun=" + iPathRun).Rows[0];
@@ -71,11 +45,6 @@ namespace 临床路径.Tests
         static DataRow Patient(int iDiagnoseId)
         {
             return Select("SELECT * FROM CPPatient WHERE iDiagnoseId=" + iDiagnoseId).Rows[0];
-        }
-
-        static T Find<T>(Control parent, string name) where T : Control
-        {
-            return (T)parent.Controls.Find(name, true).Single();
         }
 
         static IEnumerable<Control> All(Control parent)
@@ -124,11 +93,6 @@ namespace 临床路径.Tests
             Grid(f).ContextMenuStrip.Items.OfType<ToolStripMenuItem>().Single(i => i.Text == text).PerformClick();
         }
 
-        static void Press(Control parent, string name)
-        {
-            Find<Button>(parent, name).PerformClick();
-        }
-
         static void Choose(Control parent, string name, string text)
         {
             ComboBox cb = Find<ComboBox>(parent, name);
@@ -145,58 +109,6 @@ namespace 临床路径.Tests
         {
             for (DateTime end = DateTime.Now.AddMilliseconds(ms); DateTime.Now < end; Thread.Sleep(10))
                 Application.DoEvents();
-        }
-
-        /// <summary>
-        /// Runs the action; each modal dialog it opens goes, in turn, to the next answer. A failed
-        /// answer or a dialog beyond them is closed and fails the test once the action is done.
-        /// </summary>
-        static void Answering(Action act, params Action<Form>[] answers)
-        {
-            Queue<Action<Form>> queue = new Queue<Action<Form>>(answers);
-            List<Form> seen = Application.OpenForms.Cast<Form>().ToList();
-            Exception error = null;
-            using (System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = 50 })
-            {
-                timer.Tick += delegate
-                {
-                    Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Modal && x.Visible && !seen.Contains(x));
-                    if (dialog == null) return;
-                    seen.Add(dialog);
-                    try
-                    {
-                        if (queue.Count == 0) throw new InvalidOperationException("Unexpected dialog " + dialog.Text + " " + Message(dialog));
-                        queue.Dequeue()(dialog);
-                    }
-                    catch (Exception e)
-                    {
-                        error = error ?? e;
-                        dialog.Close();
-                    }
-                };
-                timer.Start();
-                act();
-            }
-            if (error != null) ExceptionDispatchInfo.Capture(error).Throw();
-            Assert.Empty(queue);
-        }
-
-        /// <summary>
-        /// The text of Mono's message box, which it draws itself from a field.
-        /// </summary>
-        static string Message(Form box)
-        {
-            FieldInfo text = box.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic);
-            return text == null ? null : (string)text.GetValue(box);
-        }
-
-        static Action<Form> Reply(string text, DialogResult button = DialogResult.OK)
-        {
-            return box =>
-            {
-                Assert.Equal(text, Message(box));
-                box.Controls.OfType<Button>().First(b => b.Text == button.ToString()).PerformClick();
-            };
         }
 
         static Action<Form> Dialog<T>(Action<T> answer) where T : Form
