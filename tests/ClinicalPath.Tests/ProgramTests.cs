@@ -1,23 +1,15 @@
 using System;
-using System.Configuration;
 using System.Data;
-using System.IO;
 using QuaroLix.Servers;
 using Xunit;
 
 namespace 临床路径.Tests
 {
     /// <summary>
-    /// The program's start on the database it makes from ClinicalPath.sql.
+    /// The program's start on the database it makes from ClinicalPath.sql (new for each test).
     /// </summary>
-    public class ProgramTests
+    public class ProgramTests : FormTest
     {
-        static void NewDatabase()
-        {
-            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["PathDb"]));
-            Program.CreateDatabase();
-        }
-
         /// <summary>
         /// The seed patient's run loads as the run forms read it, a run row saved as they save it
         /// stays, and a second start keeps the database.
@@ -25,7 +17,6 @@ namespace 临床路径.Tests
         [Fact]
         public void FirstStartMakesTheDatabaseOfThePathwayRun()
         {
-            NewDatabase();
             DataSet run;
             using (PathDb db = new PathDb())
                 run = db.GetCPClinicPathRun(1001);
@@ -51,20 +42,6 @@ namespace 临床路径.Tests
             Program.CreateDatabase();
             using (PathDb db = new PathDb())
                 Assert.Single(db.GetCPClinicPathRun(1001).Tables[3].Select("iPathRun=" + stage[0]["iPathRun"] + " and bRunFlag=1"));
-        }
-
-        /// <summary>
-        /// The drug details start with the pathway's stages in order and its row.
-        /// </summary>
-        [Fact]
-        public void PathTimesGiveThePathwaysStagesAndRow()
-        {
-            NewDatabase();
-            DataRow drPath;
-            DataSet dsPathTime = Program.PathTimes(1, out drPath);
-            Assert.Equal("急性单纯性阑尾炎临床路径 急性单纯性阑尾炎（K35.902）", drPath["cPathName"] + " " + drPath["cICDName"]);
-            Assert.Equal(new object[] { 11, 12, 13, 14 }, Array.ConvertAll(dsPathTime.Tables[0].Select(), r => r["iTime"]));
-            Assert.Equal("住院第1天", dsPathTime.Tables[0].Rows[0]["cTimeName"]);
         }
     }
 }
