@@ -67,7 +67,7 @@ Namespace IHDWSAccess.IHDExtended
             Dim xCurPhaseIns As XElement = xInstance.Elements("phaseInstance").FirstOrDefault(Function(x) x.@id = clsCurPhaseIns.id AndAlso x.@status = "0")
             If xCurPhaseIns Is Nothing Then Throw New CIHDWSException("当前步骤已执行或不存在！")
             Dim xPathway As XElement = PathwayElement(xDoc, xInstance.@pathway)
-            Dim strToPhases As String() = (xPathway.Elements("phase").First(Function(x) x.@id = xCurPhaseIns.@phase).@toPhases & "").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim strToPhases As String() = ToPhaseIDs(xPathway.Elements("phase").First(Function(x) x.@id = xCurPhaseIns.@phase))
 
             If String.IsNullOrEmpty(strPhaseID) Then
                 If strToPhases.Length > 0 Then
@@ -178,6 +178,10 @@ Namespace IHDWSAccess.IHDExtended
             Return xInstance
         End Function
 
+        Private Shared Function ToPhaseIDs(ByVal xPhase As XElement) As String()
+            Return (xPhase.@toPhases & "").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        End Function
+
         Private Shared Function PathwayElement(ByVal xDoc As XDocument, ByVal strPathwayID As String) As XElement
             Return xDoc.Root.Elements("pathway").First(Function(x) x.@id = strPathwayID)
         End Function
@@ -221,7 +225,7 @@ Namespace IHDWSAccess.IHDExtended
 
             For Each xPhase As XElement In xPathway.Elements("phase")
                 Dim clsPhase As Phase = clsPathway.phases.First(Function(x) x.id = xPhase.@id)
-                clsPhase.toPhases = (xPhase.@toPhases & "").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(strID) clsPathway.phases.First(Function(x) x.id = strID)).ToArray()
+                clsPhase.toPhases = ToPhaseIDs(xPhase).Select(Function(strID) clsPathway.phases.First(Function(x) x.id = strID)).ToArray()
                 If clsPhase.toPhases.Length = 0 Then clsPhase.toPhases = New Phase() {Nothing}
             Next
             clsPathway.evaluationItems = xPathway.Elements("evaluationItem").Select(Function(x) Fill(Of EvaluationItem)(x)).ToArray()
