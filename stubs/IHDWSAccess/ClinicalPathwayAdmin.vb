@@ -63,7 +63,7 @@ Namespace IHDWSAccess.IHDExtended
         ''' </summary>
         Public Sub ExecuteToNextPhase(ByVal strPatientID As String, ByVal clsCurPhaseIns As PhaseInstance, ByVal strPhaseID As String, ByVal clsResult As ExecutionResult)
             Dim xDoc As XDocument = Load()
-            Dim xInstance As XElement = RunningInstance(xDoc, strPatientID)
+            Dim xInstance As XElement = RunningInstance(xDoc, strPatientID, clsCurPhaseIns)
             Dim xCurPhaseIns As XElement = xInstance.Elements("phaseInstance").FirstOrDefault(Function(x) x.@id = clsCurPhaseIns.id AndAlso x.@status = "0")
             If xCurPhaseIns Is Nothing Then Throw New CIHDWSException("当前步骤已执行或不存在！")
             Dim xPathway As XElement = PathwayElement(xDoc, xInstance.@pathway)
@@ -112,7 +112,7 @@ Namespace IHDWSAccess.IHDExtended
         ''' </summary>
         Public Sub GetOptionalPhases(ByVal strPatientID As String, ByVal clsCurPhaseIns As PhaseInstance, ByVal clsQuestions As QuestionList, ByVal clsPhaseList As PhaseList)
             Dim xDoc As XDocument = Load()
-            Dim clsPathway As Pathway = ReadInstance(xDoc, RunningInstance(xDoc, strPatientID)).pathway
+            Dim clsPathway As Pathway = ReadInstance(xDoc, RunningInstance(xDoc, strPatientID, clsCurPhaseIns)).pathway
             For Each clsQuestion As Question In clsQuestions
                 If clsQuestion Is Nothing OrElse clsQuestion.result Is Nothing Then Continue For
                 Dim clsPhase As Phase = clsPathway.phases.FirstOrDefault(Function(x) x.id = clsQuestion.result.value)
@@ -121,13 +121,14 @@ Namespace IHDWSAccess.IHDExtended
         End Sub
 
         ''' <summary>
-        ''' Stores reason and reasonType on the patient's item instances of the same id and itemType.
+        ''' Stores reason and reasonType on the item instances of the same id and itemType among the patient's
+        ''' pathways in progress.
         ''' </summary>
         Public Sub SaveOrUpdateItems(ByVal strPatientID As String, ByVal clsItemInsList As UnitItemInstanceList, ByVal clsUpdatedList As UnitItemInstanceList)
             Dim xDoc As XDocument = Load()
-            Dim xInstance As XElement = RunningInstance(xDoc, strPatientID)
+            Dim xItems As List(Of XElement) = RunningInstances(xDoc, strPatientID).SelectMany(Function(x) x.Descendants("itemIns")).ToList()
             For Each clsItemIns As UnitItemInstance In clsItemInsList
-                Dim xItemIns As XElement = xInstance.Descendants("itemIns").FirstOrDefault(Function(x) x.@id = clsItemIns.id AndAlso x.@itemType = clsItemIns.itemType)
+                Dim xItemIns As XElement = xItems.FirstOrDefault(Function(x) x.@id = clsItemIns.id AndAlso x.@itemType = clsItemIns.itemType)
                 If xItemIns Is Nothing Then Throw New CIHDWSException("项目不存在：" & clsItemIns.contents)
                 xItemIns.@reason = clsItemIns.reason
                 xItemIns.@reasonType = clsItemIns.reasonType.ToString()
@@ -136,12 +137,17 @@ Namespace IHDWSAccess.IHDExtended
             Save(xDoc)
         End Sub
 
+        ''' <summary>
+        ''' The call names only the patient: it ends every pathway in progress of the patient, so the one
+        ''' on screen is always among them.
+        ''' </summary>
         Public Sub ExitPathway(ByVal strPatientID As String, ByRef bSuccess As Boolean)
             Dim xDoc As XDocument = Load()
-            Dim xInstance As XElement = RunningInstance(xDoc, strPatientID)
-            xInstance.@status = "3"
-            For Each xPhaseIns As XElement In xInstance.Elements("phaseInstance").Where(Function(x) x.@status = "0")
-                xPhaseIns.@status = "2"
+            For Each xInstance As XElement In RunningInstances(xDoc, strPatientID)
+                xInstance.@status = "3"
+                For Each xPhaseIns As XElement In xInstance.Elements("phaseInstance").Where(Function(x) x.@status = "0")
+                    xPhaseIns.@status = "2"
+                Next
             Next
             Save(xDoc)
             bSuccess = True
@@ -172,9 +178,18 @@ Namespace IHDWSAccess.IHDExtended
             Return xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@visitID = strVisitID).ToList()
         End Function
 
-        Private Shared Function RunningInstance(ByVal xDoc As XDocument, ByVal strPatientID As String) As XElement
-            Dim xInstance As XElement = xDoc.Root.Elements("instance").FirstOrDefault(Function(x) x.@patientID = strPatientID AndAlso x.@status = "5")
-            If xInstance Is Nothing Then Throw New CIHDWSException(String.Format("病人{0}没有进行中的临床路径！", strPatientID))
+        Private Shared Function RunningInstances(ByVal xDoc As XDocument, ByVal strPatientID As String) As List(Of XElement)
+            Dim xInstances As List(Of XElement) = xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@status = "5").ToList()
+            If xInstances.Count = 0 Then Throw New CIHDWSException(String.Format("病人{0}没有进行中的临床路径！", strPatientID))
+            Return xInstances
+        End Function
+
+        ''' <summary>
+        ''' The patient's pathway in progress that holds the phase instance.
+        ''' </summary>
+        Private Shared Function RunningInstance(ByVal xDoc As XDocument, ByVal strPatientID As String, ByVal clsPhaseIns As PhaseInstance) As XElement
+            Dim xInstance As XElement = RunningInstances(xDoc, strPatientID).FirstOrDefault(Function(x) x.Elements("phaseInstance").Any(Function(y) y.@id = clsPhaseIns.id))
+            If xInstance Is Nothing Then Throw New CIHDWSException("当前步骤已执行或不存在！")
             Return xInstance
         End Function
 

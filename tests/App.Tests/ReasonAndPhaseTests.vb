@@ -119,6 +119,18 @@ Public Class ReasonAndPhaseTests
     End Sub
 
     <Fact>
+    Public Sub TheSecondPathwayOfAPatientSavesItsReasonsAndMovesOnInItsOwnData()
+        Dim frm As CPMainForm = OpenPatient("P002", 1)
+        Find(Of ComboBox)(frm, "cmbCPList").SelectedIndex = 1
+        Answering(Sub() Click(Find(Of Control)(frm, "btnReason")), WriteReasons(New List(Of CPReasonItem), 0))
+        Answering(Sub() Click(Find(Of Control)(frm, "btnGotoNext")), Reply(DialogResult.Yes))
+
+        Assert.Equal("患者拒绝", ItemInstance("PHI31.J111").@reason)
+        Assert.Equal({"HP1:1", "HP2:0"}, PhaseInstances("PI3"))
+        Assert.Equal({"PH1:0"}, PhaseInstances("PI2"))
+    End Sub
+
+    <Fact>
     Public Sub TheLastPhaseFinishesThePathway()
         Dim frm As CPMainForm = OpenPatient("P004", 2)
         Dim lstStatus As New List(Of CPCommonLib.Enum_CPStatus)
