@@ -13,7 +13,7 @@ Public Class CPItemPad
 #End Region
 
 #Region "私有变量定义"
-    Private _bAnimateMouseHover As Boolean = True
+    Private _bAnimateMouseHover As Boolean = False
     Private _bShowItemPadOnly As Boolean = False
     Private _bMultiSelect As Boolean = True
     ''' <summary>

@@ -112,6 +112,7 @@ Public Class CPMainForm
 
         Me.Text = "临床路径维护"
 
+        Return True
     End Function
 
     ''' <summary>

@@ -207,7 +207,7 @@ Partial Class CPManagerForm
         Me.lblVisitID.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.lblVisitID.Location = New System.Drawing.Point(441, 10)
         Me.lblVisitID.Name = "lblVisitID"
-        Me.lblVisitID.Size = New System.Drawing.Size(28, 14)
+        Me.lblVisitID.Size = New System.Drawing.Size(28, 18)
         Me.lblVisitID.TabIndex = 19
         Me.lblVisitID.Text = "1"
         Me.lblVisitID.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -277,9 +277,9 @@ Partial Class CPManagerForm
         Me.pnlPatientInfo.Controls.Add(Me.lblDiagnosis)
         Me.pnlPatientInfo.Controls.Add(Me.cmbCPList)
         Me.pnlPatientInfo.Controls.Add(Me.lblInpNo)
-        Me.pnlPatientInfo.Controls.Add(Me.Label5)
-        Me.pnlPatientInfo.Controls.Add(Me.lblPatientID)
         Me.pnlPatientInfo.Controls.Add(Me.lblVisitID)
+        Me.pnlPatientInfo.Controls.Add(Me.lblPatientID)
+        Me.pnlPatientInfo.Controls.Add(Me.Label5)
         Me.pnlPatientInfo.Controls.Add(Me.Label8)
         Me.pnlPatientInfo.Controls.Add(Me.Label6)
         Me.pnlPatientInfo.Controls.Add(Me.Label7)

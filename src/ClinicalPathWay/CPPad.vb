@@ -17,13 +17,75 @@ Public Class CPPad
     Private m_clsNodeList As New List(Of CPNode)
 
 #Region "Properties"
+    Private _clrCurrent As Color
     Public Property clrCurrent() As Color
+        Get
+            Return _clrCurrent
+        End Get
+        Set(ByVal value As Color)
+            _clrCurrent = value
+        End Set
+    End Property
+
+    Private _clrExecuted As Color
     Public Property clrExecuted() As Color
+        Get
+            Return _clrExecuted
+        End Get
+        Set(ByVal value As Color)
+            _clrExecuted = value
+        End Set
+    End Property
+
+    Private _clrExecutedLinkLine As Color
     Public Property clrExecutedLinkLine() As Color
+        Get
+            Return _clrExecutedLinkLine
+        End Get
+        Set(ByVal value As Color)
+            _clrExecutedLinkLine = value
+        End Set
+    End Property
+
+    Private _clrTimeSeparatorLine As Color
     Public Property clrTimeSeparatorLine() As Color
+        Get
+            Return _clrTimeSeparatorLine
+        End Get
+        Set(ByVal value As Color)
+            _clrTimeSeparatorLine = value
+        End Set
+    End Property
+
+    Private _clrUnExecuted As Color
     Public Property clrUnExecuted() As Color
+        Get
+            Return _clrUnExecuted
+        End Get
+        Set(ByVal value As Color)
+            _clrUnExecuted = value
+        End Set
+    End Property
+
+    Private _clrUnExecutedLinkLine As Color
     Public Property clrUnExecutedLinkLine() As Color
+        Get
+            Return _clrUnExecutedLinkLine
+        End Get
+        Set(ByVal value As Color)
+            _clrUnExecutedLinkLine = value
+        End Set
+    End Property
+
+    Private _clsPathwayInstance As PathwayInstance
     Public Property clsPathwayInstance() As PathwayInstance
+        Get
+            Return _clsPathwayInstance
+        End Get
+        Set(ByVal value As PathwayInstance)
+            _clsPathwayInstance = value
+        End Set
+    End Property
 
     Private _CompactMode As Boolean
     ''' <summary>
@@ -135,7 +197,7 @@ Public Class CPPad
 
     ''' <summary>
     ''' Link lines join each node to its children. Between two levels a separator is drawn, and above
-    ''' each level the time of its first node: the day it ran, else how long it lasts.
+    ''' each level the day its executed node ran, else how long its first node lasts.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
@@ -147,7 +209,8 @@ Public Class CPPad
                 End Using
             Next
             If i = 0 OrElse clsNode.nLevel > m_clsNodeList(i - 1).nLevel Then
-                e.Graphics.DrawString(If(String.IsNullOrEmpty(clsNode.strTime), clsNode.strLastingTime, clsNode.strTime), Font, Brushes.DimGray, clsNode.Location.X, clsNode.Location.Y - CONST_INT_MARGIN + 4)
+                Dim clsExecuted As CPNode = m_clsNodeList.Find(Function(x) x.nLevel = clsNode.nLevel AndAlso x.bExecuted)
+                e.Graphics.DrawString(If(clsExecuted Is Nothing, clsNode.strLastingTime, clsExecuted.strTime), Font, Brushes.DimGray, clsNode.Location.X, clsNode.Location.Y - CONST_INT_MARGIN + 4)
                 If i > 0 Then
                     Dim nX As Integer = clsNode.Location.X - CONST_INT_LEVELSPACE \ 2
                     Using penSeparator As New Pen(clrTimeSeparatorLine)

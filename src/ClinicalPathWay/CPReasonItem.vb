@@ -26,7 +26,15 @@ Public Class CPReasonItem
         End Set
     End Property
 
+    Private _clsUnitItemIns As UnitItemInstance
     Public Property clsUnitItemIns() As UnitItemInstance
+        Get
+            Return _clsUnitItemIns
+        End Get
+        Set(ByVal value As UnitItemInstance)
+            _clsUnitItemIns = value
+        End Set
+    End Property
 
     Private _clsCommonReasonList As CommonReasonList
     Public Property clsCommonReasonList() As CommonReasonList
