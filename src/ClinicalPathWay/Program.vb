@@ -39,7 +39,8 @@ Module Program
         AddHandler frmMain.CPStatusChanged, AddressOf CPMainForm_CPStatusChanged
         frmMain.LoadPatientData(m_stPatientInfo, m_stVisitInfo)
         If Not String.IsNullOrEmpty(frmMain.strErr) Then Console.WriteLine(frmMain.strErr)
-        If bAdmin Then
+        ' Without a pathway to execute, the maintenance tab opens instead.
+        If bAdmin OrElse Not String.IsNullOrEmpty(frmMain.strErr) Then
             frmMain.Open(Enum_CPFormType.CPAdmin)
         Else
             frmMain.Open(Enum_CPFormType.CPManager)
@@ -49,7 +50,8 @@ Module Program
 
     ''' <summary>
     ''' Two steps: choosing a pathway of the department and diagnosis, then the patient bound to it.
-    ''' Binding is the host's own work, so the choice and the end of the wizard are only written out.
+    ''' Binding is the host's own work, so the choice, the end of the wizard and the way to the pathway
+    ''' management are only written out. Without a choice the wizard stays on the first step.
     ''' </summary>
     Friend Function NewBindWizard(ByVal strDeptID As String, ByVal strDiagCode As String) As WizardForm
         Dim frmChoose As New CPChooseForm
@@ -62,12 +64,18 @@ Module Program
         frmBindSuccess.strVisitID = m_stVisitInfo.struINPVisitInfo.nVisitID.ToString()
         frmBindSuccess.strInpNo = m_stVisitInfo.struINPVisitInfo.strINP_NO
         frmBindSuccess.strDiagnosis = m_stVisitInfo.struINPVisitInfo.strDiagnosis
+        AddHandler frmBindSuccess.GotoCPManager, Sub(eEvent As CommonLib.GlobalEnum.Enum_Action) Console.WriteLine("GotoCPManager: " & eEvent.ToString())
 
         Dim frmWizard As New WizardForm
         frmWizard.NaviInfoList.Add(New WizardElement With {.strTitle = "选择临床路径", .objMain = frmChoose, .bPreviousEnable = True})
         frmWizard.NaviInfoList.Add(New WizardElement With {.strTitle = "引入临床路径", .objMain = frmBindSuccess, .bPreviousEnable = True})
         AddHandler frmWizard.NextStepEntering, Sub(e As WizardEventArgs)
-                                                   If e.objCurFrm IsNot frmChoose OrElse frmChoose.clsPathway Is Nothing Then Exit Sub
+                                                   If e.objCurFrm IsNot frmChoose Then Exit Sub
+                                                   If frmChoose.clsPathway Is Nothing Then
+                                                       CommonLib.GlobalFunc.MeDNAMsgBox(frmWizard, "请选择临床路径！", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Warning, "集成医疗终端", MessageBoxDefaultButton.Button1)
+                                                       e.bCancel = True
+                                                       Exit Sub
+                                                   End If
                                                    frmBindSuccess.strCPName = frmChoose.clsPathway.name
                                                    Console.WriteLine("Pathway chosen: " & frmChoose.clsPathway.id & " " & frmChoose.clsPathway.name)
                                                End Sub
@@ -76,11 +84,16 @@ Module Program
     End Function
 
     ''' <summary>
-    ''' The evaluation of the patient's pathway in progress.
+    ''' The evaluation of the patient's pathway in progress, or without a pathway when the service has
+    ''' none for the patient.
     ''' </summary>
     Friend Function NewEvaluateForm() As CPEvaluateForm
         Dim clsPathwayInstanceList As New PathwayInstanceList
-        CommonLib.GlobalType.IHDObject.clsClinicalPathwayAdmin.QueryPathwayInstance(m_stPatientInfo.strPatientID, m_stVisitInfo.struINPVisitInfo.nVisitID.ToString(), True, clsPathwayInstanceList)
+        Try
+            CommonLib.GlobalType.IHDObject.clsClinicalPathwayAdmin.QueryPathwayInstance(m_stPatientInfo.strPatientID, m_stVisitInfo.struINPVisitInfo.nVisitID.ToString(), True, clsPathwayInstanceList)
+        Catch ex As Exception
+            CommonLib.GlobalFunc.MeDNAMsgBox(Nothing, "临床路径数据获取失败！", CommonLib.GlobalFunc.GetIHDWSExceptionString(ex), MessageBoxButtons.OK, MessageBoxIcon.Error, "集成医疗终端", MessageBoxDefaultButton.Button1)
+        End Try
         Dim frmEvaluate As New CPEvaluateForm
         If clsPathwayInstanceList.Count > 0 Then frmEvaluate.clsPathway = clsPathwayInstanceList(0).pathway
         Return frmEvaluate

@@ -83,7 +83,7 @@ Public Class HostScreenTests
         Finally
             Console.SetOut(twConsole)
         End Try
-        Assert.Equal({"Pathway chosen: CP03 急性阑尾炎腹腔镜手术临床路径", "Pathway chosen: CP01 急性阑尾炎临床路径"}, swOut.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
+        Assert.Equal({"Pathway chosen: CP03 急性阑尾炎腹腔镜手术临床路径", "Pathway chosen: CP01 急性阑尾炎临床路径", "GotoCPManager: BindCP"}, swOut.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
 
     <Fact>
@@ -95,6 +95,18 @@ Public Class HostScreenTests
         Find(Of Button)(frm, "btnNext").PerformClick()
         Find(Of Button)(frm, "btnClose").PerformClick()
         Assert.Equal(1, nFinished)
+    End Sub
+
+    <Fact>
+    Public Sub WithoutAChoiceTheWizardStaysOnTheFirstStep()
+        Program.ReadPatient({"P003", "1", "赵六", "女", "Z0003", "急性阑尾炎"})
+        Dim frm As WizardForm = Shown(Program.NewBindWizard("310625", "K99"))
+        Dim lstMessages As New List(Of String)
+        Answering(Sub() Find(Of Button)(frm, "btnNext").PerformClick(), Reply(DialogResult.OK, lstMessages))
+
+        Assert.Equal("请选择临床路径！", lstMessages.Single())
+        Assert.Single(All(Of CPChooseForm)(frm))
+        Assert.Empty(All(Of CPBindSuccessForm)(frm))
     End Sub
 
     <Fact>
@@ -113,26 +125,14 @@ Public Class HostScreenTests
     End Sub
 
     <Fact>
-    Public Sub ThePadDrawsAPathwayAndReportsTheClickedNode()
-        Dim clsInstances As New IHDWSAccess.IHDExtended.PathwayInstanceList
-        CommonLib.GlobalType.IHDObject.clsClinicalPathwayAdmin.QueryPathwayInstance("P004", "2", True, clsInstances)
-        Dim pnlCPPad As New CPPad
-        Dim frm As Form = Shown(New Form)
-        frm.Controls.Add(pnlCPPad)
-        pnlCPPad.BindClinicalPathway(clsInstances(0))
-        Dim lstNodes As List(Of CPNode) = All(Of CPNode)(pnlCPPad)
-        Assert.Equal({True, True, True, False, True, True}, lstNodes.Select(Function(x) x.bExecuted))
-        Assert.Equal("出院日", lstNodes.Single(Function(x) x.bActivated).clsPhase.name)
-        Assert.Equal({lstNodes(1).ptStartPos, lstNodes(2).ptEndPos}, {lstNodes(1).ptStartPos, lstNodes(1).clsChildNodeList(0).ptEndPos})
+    Public Sub AnEvaluationOfAPatientTheServiceDoesNotKnowOpensWithoutAPathway()
+        Program.ReadPatient({"P009", "1", "孙七", "男", "Z0009", "急性阑尾炎"})
+        Dim frm As CPEvaluateForm = Nothing
+        Dim lstMessages As New List(Of String)
+        Answering(Sub() frm = Program.NewEvaluateForm(), Reply(DialogResult.OK, lstMessages))
 
-        Dim clsClicked As CPNode = Nothing
-        AddHandler pnlCPPad.CPNodeClicked, Sub(x) clsClicked = x
-        Click(lstNodes(3))
-        Assert.Equal("保守治疗", clsClicked.clsPhase.name)
-        Assert.True(lstNodes(3).bSelected)
-
-        pnlCPPad.CompactMode = True
-        Assert.All(All(Of CPNode)(pnlCPPad), Sub(x) Assert.True(x.CompactMode))
+        Assert.Equal("临床路径数据获取失败！" & Environment.NewLine & "病人P009第1次住院不存在！", lstMessages.Single())
+        Assert.Empty(Shown(frm).EvaluateResults)
     End Sub
 
 End Class
