@@ -1,7 +1,9 @@
 // Stand-in for DevExpress XtraGrid, the grid that cannot be had: a GridControl over a Windows Forms
 // DataGridView, whose GridView shows the rows of its data source sorted by its sort info, the first
 // GroupCount sort columns as groups named in a first column, lookups by their display member and
-// check editors as check boxes, both edited by a click. Row handles are the rows' places in the grid.
+// check editors as check boxes, both edited by a click. Row handles are the rows' places in the grid;
+// the focus stays on its data row when the source is refiltered or a row removed, and a new data
+// source raises the focus event for its focused row.
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -148,6 +150,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         DataGridView grid;
         DataView source, shown;
         int focused = InvalidRowHandle;
+        DataRow focusedRow;
         bool busy;
 
         public GridView()
@@ -199,7 +202,12 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         public void MoveLast()
         {
-            DataGridViewCell cell = RowCount == 0 ? null : grid.Rows[RowCount - 1].Cells.Cast<DataGridViewCell>().FirstOrDefault(c => c.Visible);
+            Focus(RowCount - 1);
+        }
+
+        void Focus(int rowHandle)
+        {
+            DataGridViewCell cell = rowHandle < 0 || rowHandle >= grid.Rows.Count ? null : grid.Rows[rowHandle].Cells.Cast<DataGridViewCell>().FirstOrDefault(c => c.Visible);
             if (cell != null) grid.CurrentCell = cell;
         }
 
@@ -249,26 +257,30 @@ namespace DevExpress.XtraGrid.Views.Grid
             Follow();
             grid.DataSource = shown;
             busy = false;
-            if (shown != null) shown.ListChanged += RowAdded;
+            if (shown != null) shown.ListChanged += RowsChanged;
+            focused = InvalidRowHandle;
             Layout();
         }
 
         /// <summary>
         /// A row that comes into an empty view takes the focus, as a view with rows always has one
-        /// focused.
+        /// focused. Once a row is removed, the focus is the row the grid now shows focused (during
+        /// the removal it names the focused row by its old place).
         /// </summary>
-        void RowAdded(object sender, ListChangedEventArgs e)
+        void RowsChanged(object sender, ListChangedEventArgs e)
         {
-            if (sender != shown || e.ListChangedType != ListChangedType.ItemAdded || grid.CurrentCell != null || grid.Rows.Count == 0) return;
-            DataGridViewCell cell = grid.Rows[0].Cells.Cast<DataGridViewCell>().FirstOrDefault(c => c.Visible);
-            if (cell != null) grid.CurrentCell = cell;
+            if (sender != shown) return;
+            if (e.ListChangedType == ListChangedType.ItemDeleted) FocusChanged();
+            if (e.ListChangedType == ListChangedType.ItemAdded && grid.CurrentCell == null) Focus(0);
         }
 
         void SourceChanged(object sender, ListChangedEventArgs e)
         {
             if (e.ListChangedType != ListChangedType.Reset) return;
+            DataRow row = GetDataRow(FocusedRowHandle);
             busy = true;
             Follow();
+            Focus(shown.Cast<DataRowView>().ToList().FindIndex(r => r.Row == row));
             busy = false;
             FocusChanged();
         }
@@ -315,9 +327,10 @@ namespace DevExpress.XtraGrid.Views.Grid
         void FocusChanged()
         {
             int now = FocusedRowHandle;
-            if (now == focused) return;
+            if (now == focused && GetDataRow(now) == focusedRow) return;
             FocusedRowChangedEventArgs e = new FocusedRowChangedEventArgs(focused, now);
             focused = now;
+            focusedRow = GetDataRow(now);
             FocusedRowChanged?.Invoke(this, e);
         }
 

@@ -1,6 +1,8 @@
 // Stand-in for DevExpress XtraTreeList, the tree that cannot be had: a Windows Forms TreeView that
 // shows the rows of its data source, each under the row whose KeyFieldName is its ParentFieldName,
-// with the visible columns' values as the node's text.
+// with the visible columns' values as the node's text. A right click on a node offers those columns
+// to edit: one with a lookup offers the lookup's rows, another a box whose text is written when the
+// menu closes (Enter or a click elsewhere).
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -57,6 +59,50 @@ namespace DevExpress.XtraTreeList
         public void DeleteNode(TreeListNode node)
         {
             ((DataRowView)node.Tag).Delete();
+        }
+
+        protected override void OnNodeMouseClick(TreeNodeMouseClickEventArgs e)
+        {
+            base.OnNodeMouseClick(e);
+            if (e.Button != MouseButtons.Right) return;
+            SelectedNode = e.Node;
+            DataRowView row = (DataRowView)e.Node.Tag;
+            ContextMenuStrip menu = new ContextMenuStrip();
+            foreach (TreeListColumn c in Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex))
+            {
+                string field = c.FieldName;
+                ToolStripMenuItem cell = new ToolStripMenuItem(c.Caption + ": " + CellText(row, c));
+                RepositoryItemLookUpEdit lookUp = c.ColumnEdit as RepositoryItemLookUpEdit;
+                if (lookUp != null)
+                    foreach (KeyValuePair<object, string> item in lookUp.Items())
+                    {
+                        object value = item.Key;
+                        cell.DropDownItems.Add(item.Value, null, delegate { row.Row[field] = value; });
+                    }
+                else
+                {
+                    ToolStripTextBox box = new ToolStripTextBox { Text = Convert.ToString(row[field]) };
+                    // Mono leaves the menu open when a click elsewhere closes the box's drop-down.
+                    cell.DropDown.Closed += (sender, closed) =>
+                    {
+                        if (closed.CloseReason == ToolStripDropDownCloseReason.AppClicked) menu.Close();
+                    };
+                    menu.Closed += delegate
+                    {
+                        // Text the column cannot take is dropped, as the grid drops it.
+                        try
+                        {
+                            if (box.Text != Convert.ToString(row[field])) row.Row[field] = box.Text == "" ? DBNull.Value : (object)box.Text;
+                        }
+                        catch (ArgumentException)
+                        {
+                        }
+                    };
+                    cell.DropDownItems.Add(box);
+                }
+                menu.Items.Add(cell);
+            }
+            menu.Show(this, e.Location);
         }
 
         void DataChanged(object sender, ListChangedEventArgs e)

@@ -250,6 +250,7 @@ namespace 临床路径.PathRun
                         {
                             iType = t;
                         }
+                        if (t == iType) dr1["sel"] = 1;
                     }
                     dsCPClinicPathRun.Tables[3].AcceptChanges();
                 }

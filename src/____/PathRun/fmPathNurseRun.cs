@@ -368,6 +368,7 @@ namespace 临床路径.PathRun
                     {
                         iOldType = iNewType1;
                     }
+                    if (iNewType1 == iOldType) drNew["sel"] = 1;
                 }
 
                 // Keeps selection edits out of the row state, so bt_save_Click's GetChanges never
