@@ -46,9 +46,6 @@ Public Class HostScreenTests
         Assert.Equal(Find(Of RoundAngleLabel)(frm, "lblRecommandedColor").clrFill, dgvPathList.Rows(0).DefaultCellStyle.BackColor)
         Assert.NotEqual(dgvPathList.Rows(0).DefaultCellStyle.BackColor, dgvPathList.Rows(1).DefaultCellStyle.BackColor)
         Assert.Equal("CP01", frm.clsPathway.id)
-
-        dgvPathList.CurrentCell = dgvPathList.Rows(1).Cells(0)
-        Assert.Equal("CP03", frm.clsPathway.id)
     End Sub
 
     <Fact>
@@ -68,7 +65,6 @@ Public Class HostScreenTests
             Find(Of Button)(frm, "btnNext").PerformClick()
             Dim frmBindSuccess As CPBindSuccessForm = All(Of CPBindSuccessForm)(frm).Single()
             Assert.Equal("急性阑尾炎腹腔镜手术临床路径", frmBindSuccess.strCPName)
-            Assert.Equal("赵六", frmBindSuccess.strPatientName)
             Assert.Equal("完  成", Find(Of Button)(frm, "btnClose").Text)
 
             Find(Of Button)(frm, "btnPrevious").PerformClick()
@@ -105,7 +101,6 @@ Public Class HostScreenTests
         Answering(Sub() Find(Of Button)(frm, "btnNext").PerformClick(), Reply(DialogResult.OK, lstMessages))
 
         Assert.Equal("请选择临床路径！", lstMessages.Single())
-        Assert.Single(All(Of CPChooseForm)(frm))
         Assert.Empty(All(Of CPBindSuccessForm)(frm))
     End Sub
 

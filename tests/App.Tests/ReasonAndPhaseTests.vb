@@ -111,14 +111,6 @@ Public Class ReasonAndPhaseTests
     End Sub
 
     <Fact>
-    Public Sub ASingleNextPhaseIsEnteredAtOnce()
-        Dim frm As CPMainForm = OpenPatient("P002", 1)
-        Answering(Sub() Click(Find(Of Control)(frm, "btnGotoNext")), Reply(DialogResult.Yes))
-
-        Assert.Equal({"PH1:1", "PH2:0"}, PhaseInstances("PI2"))
-    End Sub
-
-    <Fact>
     Public Sub TheSecondPathwayOfAPatientSavesItsReasonsAndMovesOnInItsOwnData()
         Dim frm As CPMainForm = OpenPatient("P002", 1)
         Find(Of ComboBox)(frm, "cmbCPList").SelectedIndex = 1

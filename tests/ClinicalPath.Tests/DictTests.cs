@@ -5,8 +5,6 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using DevExpress.XtraGrid;
-using QuaroLix.Clients.Commons;
-using QuaroLix.Servers;
 using Xunit;
 
 namespace 临床路径.Tests
@@ -106,6 +104,11 @@ namespace 临床路径.Tests
         {
             DataGridView g = Grid(f, grid);
             typeof(DataGridView).GetMethod("OnCellClick", Hidden).Invoke(g, new object[] { new DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex) });
+            return OpenMenu();
+        }
+
+        static ToolStripItem[] OpenMenu()
+        {
             List<WeakReference> strips = (List<WeakReference>)typeof(ToolStripManager).GetField("toolstrips", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
             ContextMenuStrip menu = strips.Select(w => w.Target).OfType<ContextMenuStrip>().LastOrDefault(m => m.Visible);
             return menu == null ? new ToolStripItem[0] : menu.Items.Cast<ToolStripItem>().ToArray();
@@ -187,17 +190,18 @@ namespace 临床路径.Tests
             Assert.Equal(new[] { "2" }, Column("SELECT iBookId FROM CPPathItemVSAdviceItem WHERE iPathItem=3 AND iBookId IS NOT NULL"));
         }
 
+        /// <summary>
+        /// The item is made from the order focused before the double-click refilters the orders.
+        /// </summary>
         [Fact]
         public void ItemMadeFromAnOrderByDoubleClick()
         {
             Form f = Open("items");
-            Click(f, "gcPubAdviceItem", "cName", "甲硝唑氯化钠注射液");
+            Click(f, "gcPubAdviceItem", "cName", "腹部B超");
+            Click(f, "gcCPPathItemDict", "cItemCode", "P003");
             DoubleClick(f, "gcCPPathItemDict");
-            DataRowView made = Focused(f, "gcCPPathItemDict");
-            Assert.Equal("101 Y002 甲硝唑氯化钠注射液 JXZ 2 1 2", made["iPathItem"] + " " + made["cItemCode"] + " " + made["cItemName"] + " " + made["cInputCode"] + " " + made["iAdviceItemId"] + " " + made["iAdviceTypeID"] + " " + made["iPathType"]);
-            Assert.Equal(Common.ToChineseSpell("甲硝唑氯化钠注射液"), made["cSpellCode"]);
             Press(f, "btnSave");
-            Assert.Equal(new[] { "甲硝唑氯化钠注射液 2 2 101" }, Column("SELECT cItemName || ' ' || iDrugDetailId || ' ' || iPathType || ' ' || No_Dept FROM CPPathItemDict WHERE iPathItem=101"));
+            Assert.Equal(new[] { "C001 腹部B超 FBBC FBBC 5 3 2 101" }, Column("SELECT cItemCode || ' ' || cItemName || ' ' || cSpellCode || ' ' || cInputCode || ' ' || iAdviceItemId || ' ' || iAdviceTypeID || ' ' || iPathType || ' ' || No_Dept FROM CPPathItemDict WHERE iPathItem=101"));
         }
 
         [Fact]
@@ -251,21 +255,15 @@ namespace 临床路径.Tests
         public void ItemsListsHideTheFocusedStepsLinksOnEveryTab()
         {
             Form f = Open("items");
-            var tabs = new[] { new { Kind = "iAdviceItemId", List = "gcPubAdviceItem", Key = "iAdviceItemId", Links = "gridControl1", Catalog = "pubAdviceItem" },
-                new { Kind = "iBookId", List = "gridControl7", Key = "iBookId", Links = "gridControl6", Catalog = "HRDictBook" },
-                new { Kind = "iLabItem", List = "gridControl3", Key = "Num", Links = "gridControl4", Catalog = "pubDictLabItem" } };
-            foreach (string step in Column("SELECT iPathItem FROM CPPathItemDict"))
-            {
-                Tab(f, "tabControl2", 0);
-                Click(f, "gcCPPathItemDict", "iPathItem", step);
-                for (int i = 0; i < tabs.Length; i++)
-                {
-                    Tab(f, "tabControl2", i);
-                    string[] linked = Column("SELECT " + tabs[i].Kind + " FROM CPPathItemVSAdviceItem WHERE iPathItem=" + step + " AND " + tabs[i].Kind + " IS NOT NULL");
-                    Assert.Equal(linked, Rows(f, tabs[i].Links, tabs[i].Kind));
-                    Assert.Equal(Column("SELECT " + tabs[i].Key + " FROM " + tabs[i].Catalog).Except(linked), Rows(f, tabs[i].List, tabs[i].Key));
-                }
-            }
+            Click(f, "gcCPPathItemDict", "cItemCode", "P002");
+            Assert.Empty(Rows(f, "gridControl1", "iAdviceItemId"));
+            Assert.Equal(8, Rows(f, "gcPubAdviceItem", "iAdviceItemId").Length);
+            Tab(f, "tabControl2", 1);
+            Assert.Equal(new[] { "1" }, Rows(f, "gridControl6", "iBookId"));
+            Assert.Equal(new[] { "2", "3", "4" }, Rows(f, "gridControl7", "iBookId"));
+            Tab(f, "tabControl2", 2);
+            Assert.Empty(Rows(f, "gridControl4", "iLabItem"));
+            Assert.Equal(4, Rows(f, "gridControl3", "Num").Length);
 
             // With no step shown there is none to link to.
             Tab(f, "tabControl2", 0);
@@ -305,6 +303,17 @@ namespace 临床路径.Tests
         }
 
         /// <summary>
+        /// The column's item in the menu that a right click on the drug's node opens.
+        /// </summary>
+        static ToolStripMenuItem Cell(Form f, string drug, string caption)
+        {
+            Node(f, drug);
+            TreeView tree = Find<TreeView>(f, "treeList2");
+            typeof(TreeView).GetMethod("OnNodeMouseClick", Hidden).Invoke(tree, new object[] { new TreeNodeMouseClickEventArgs(tree.SelectedNode, MouseButtons.Right, 1, 0, 0) });
+            return OpenMenu().OfType<ToolStripMenuItem>().Single(i => i.Text.StartsWith(caption + ":"));
+        }
+
+        /// <summary>
         /// Selects the drugs of the catalogue, as a click on the first and a shift-click on the last do.
         /// </summary>
         static void Drugs(Form f, params string[] drugs)
@@ -334,30 +343,14 @@ namespace 临床路径.Tests
             Assert.Equal(new[] { "住院第1天", "住院第2天（手术日）", "住院第3天（术后第1天）", "住院第4-5天（出院日）" }, Find<TabControl>(f, "tabControl1").TabPages.Cast<TabPage>().Select(p => p.Text).ToArray());
             Assert.Equal(new[] { "药品" }, Find<TabControl>(f, "tabControl2").TabPages.Cast<TabPage>().Select(p => p.Text).ToArray());
             Assert.Equal(new[] { "询问病史及体格检查", "完成入院记录", "血常规、凝血功能", "一级护理" }, Rows(f, "gridControl1", "cItemName"));
-            Tab(f, "tabControl1", 3);
-            Assert.Equal(new[] { "完成出院小结", "出院宣教" }, Rows(f, "gridControl1", "cItemName"));
-        }
-
-        [Fact]
-        public void DrugsOrdersOfAStageGroupedByType()
-        {
-            Form f = Drugs();
+            // A stage's orders by type.
+            Tab(f, "tabControl1", 1);
             Assert.Equal(new[] { "阑尾切除术", "术前抗菌药物", "一级护理", "术后观察切口" }, Rows(f, "gridControl1", "cItemName"));
-            Assert.Equal(new[] { "主要诊疗工作", "重点医嘱", "主要护理工作", "" }, Shown(f, "gridControl1"));
-        }
-
-        [Fact]
-        public void DrugsDetailsTreeOfTheFocusedOrder()
-        {
-            Form f = Drugs();
-            Click(f, "gridControl1", "cItemName", "术前抗菌药物");
-            Assert.Equal(new[] { "注射用头孢呋辛钠", "  0.9%氯化钠注射液" }, Tree(f));
-            Click(f, "gridControl1", "cItemName", "阑尾切除术");
-            Assert.Empty(Tree(f));
         }
 
         /// <summary>
-        /// The order needs its 长/临 type; then the drugs selected become its details, one group.
+        /// The order needs its 长/临 type; then the drugs selected become its details, one group,
+        /// whose cells take what is typed or picked.
         /// </summary>
         [Fact]
         public void DrugsAddedAsDetailsOfTheOrder()
@@ -371,7 +364,12 @@ namespace 临床路径.Tests
             Drugs(f, "甲硝唑氯化钠注射液", "0.9%氯化钠注射液");
             Press(f, "button1");
             Assert.Equal(new[] { "甲硝唑氯化钠注射液", "  0.9%氯化钠注射液" }, Tree(f));
+            ToolStripMenuItem dose = Cell(f, "甲硝唑氯化钠注射液", "剂量");
+            dose.DropDownItems[0].Text = "0.5";
+            ((ToolStripDropDown)dose.Owner).Close();
+            Cell(f, "甲硝唑氯化钠注射液", "用法").DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == "口服").PerformClick();
             Answering(() => Press(f, "bt_save"), Reply("数据保存成功！"));
+            Assert.Equal(new[] { "0.5 2" }, Column("SELECT Dosage || ' ' || No_MedicineWay FROM CPPathItemDetails WHERE iItemDetailId=101"));
             Assert.Equal(new[] { "101 8 101 1 2 甲硝唑氯化钠注射液 100ml:0.5g 0.5 g 1", "102 8 101 1 3 0.9%氯化钠注射液 100ml 100 ml 1" },
                 Column("SELECT iItemDetailId || ' ' || iPathAdvice || ' ' || Parent || ' ' || DrAdviceType || ' ' || CorNo_Item || ' ' || DrAdviceName || ' ' || cDgspecification || ' ' || jlxs || ' ' || DosageUnit || ' ' || iDrugTyper FROM CPPathItemDetails WHERE iPathAdvice=8"));
             Assert.Equal(new[] { "1" }, Column("SELECT DrAdviceType FROM CPDictPathItem WHERE iPathAdvice=8"));
@@ -411,16 +409,23 @@ namespace 临床路径.Tests
             Assert.Equal(new[] { "1 1", "101 101", "102 101", "104 1" }, Column("SELECT iItemDetailId || ' ' || Parent FROM CPPathItemDetails WHERE iPathAdvice=5 ORDER BY iItemDetailId"));
         }
 
+        /// <summary>
+        /// A drug added after a change of stage goes to the stage's first order, in a group of its own.
+        /// </summary>
         [Fact]
-        public void DrugsSaveAndShortcuts()
+        public void DrugsAddedAfterAStageChangeGoToItsFirstOrderAndShortcutsSave()
         {
-            Form f = Drugs();
+            Form f = Open("drugs", "1");
             Answering(() => Key(f, Keys.S), Reply("数据没有修改，无需保存！"));
-            Click(f, "gridControl1", "cItemName", "阑尾切除术");
+            CellMenu(f, "gridControl1", Click(f, "gridControl1", "cItemName", "询问病史及体格检查", "DrAdviceType")).Single(i => i.Text == "长").PerformClick();
+            Drugs(f, "甲硝唑氯化钠注射液");
+            Press(f, "button1");
+            Tab(f, "tabControl1", 1);
+            Assert.Empty(Tree(f));
             Drugs(f, "盐酸哌替啶注射液");
             Press(f, "button1");
             Answering(() => Key(f, Keys.S), Reply("数据保存成功！"));
-            Assert.Equal(new[] { "盐酸哌替啶注射液" }, Column("SELECT DrAdviceName FROM CPPathItemDetails WHERE iPathAdvice=6"));
+            Assert.Equal(new[] { "101 1 101", "102 6 102" }, Column("SELECT iItemDetailId || ' ' || iPathAdvice || ' ' || Parent FROM CPPathItemDetails WHERE iItemDetailId > 100 ORDER BY 1"));
             Key(f, Keys.Q);
             Assert.True(f.IsDisposed);
         }

@@ -7,7 +7,7 @@ using System.Linq;
 using System.Reflection;
 using System.Runtime.ExceptionServices;
 using System.Windows.Forms;
-using QuaroLix.Servers;
+using Mono.Data.Sqlite;
 using Xunit;
 
 [assembly: CollectionBehavior(DisableTestParallelization = true)]
@@ -20,9 +20,11 @@ namespace 临床路径.Tests
     /// </summary>
     public abstract class FormTest : IDisposable
     {
+        static readonly string Database = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["PathDb"]);
+
         protected FormTest()
         {
-            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["PathDb"]));
+            File.Delete(Database);
             Program.CreateDatabase();
         }
 
@@ -32,9 +34,17 @@ namespace 临床路径.Tests
                 f.Dispose();
         }
 
-        protected static DataTable Select(string sql)
+        /// <summary>
+        /// The rows of the query, with the values as @p0, @p1, ...
+        /// </summary>
+        protected static DataTable Select(string sql, params object[] values)
         {
-            using (PathDb db = new PathDb()) return db.ExecuteSelect(sql).Tables[0];
+            SqliteDataAdapter adapter = new SqliteDataAdapter(sql, "Data Source=" + Database);
+            for (int i = 0; i < values.Length; i++)
+                adapter.SelectCommand.Parameters.AddWithValue("@p" + i, values[i]);
+            DataTable t = new DataTable();
+            adapter.Fill(t);
+            return t;
         }
 
         protected static T Find<T>(Control parent, string name) where T : Control

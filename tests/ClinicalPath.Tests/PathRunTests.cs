@@ -39,12 +39,12 @@ namespace 临床路径.Tests
 
         static DataRow Run(int iPathRun)
         {
-            return Select("SELECT * FROM CPClinicPathRun WHERE iPathRun=" + iPathRun).Rows[0];
+            return Select("SELECT * FROM CPClinicPathRun WHERE iPathRun=@p0", iPathRun).Rows[0];
         }
 
         static DataRow Patient(int iDiagnoseId)
         {
-            return Select("SELECT * FROM CPPatient WHERE iDiagnoseId=" + iDiagnoseId).Rows[0];
+            return Select("SELECT * FROM CPPatient WHERE iDiagnoseId=@p0", iDiagnoseId).Rows[0];
         }
 
         static IEnumerable<Control> All(Control parent)
@@ -155,6 +155,19 @@ namespace 临床路径.Tests
             Assert.Equal(new[] { "术前抗菌药物", "阑尾切除术" }, Selected(f));
             Row(f, "术前抗菌药物", true);
             Assert.Equal(new[] { "阑尾切除术" }, Selected(f));
+        }
+
+        /// <summary>
+        /// 全选 ticks the unrun rows of the shown stage of the first one's run type, as a click would.
+        /// </summary>
+        [Theory]
+        [InlineData("doctor")]
+        [InlineData("nurse")]
+        public void SelectAllSelectsTheRowsOfTheFirstRowsRunType(string form)
+        {
+            Form f = Open(form, 1001);
+            Find<RadioButton>(f, "rb_selectAll").Checked = true;
+            Assert.Equal(new[] { "术前抗菌药物", "阑尾切除术" }, Selected(f));
         }
 
         [Theory]
