@@ -86,6 +86,8 @@ namespace DevExpress.XtraTreeList
                     cell.DropDown.Closed += (sender, closed) =>
                     {
                         if (closed.CloseReason == ToolStripDropDownCloseReason.AppClicked) menu.Close();
+                        // Escape leaves the cell as it was.
+                        if (closed.CloseReason == ToolStripDropDownCloseReason.Keyboard) box.Text = Convert.ToString(row[field]);
                     };
                     menu.Closed += delegate
                     {

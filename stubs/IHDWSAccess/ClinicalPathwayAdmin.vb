@@ -266,6 +266,8 @@ Namespace IHDWSAccess.IHDExtended
                     End Function).ToArray()
                     Return clsGroupIns
                 End Function).ToArray()
+                ' A phase instance that holds no item instances yet shows its phase's template items.
+                If clsPhaseIns.unitItemGroupIns.Length = 0 Then clsPhaseIns.unitItemGroupIns = Nothing
                 Return clsPhaseIns
             End Function).ToArray()
             clsInstance.currentPhaseInstance = If(clsInstance.phaseInstances.FirstOrDefault(Function(x) x.status = 0), clsInstance.phaseInstances.LastOrDefault())

@@ -138,6 +138,20 @@ Public Class PathwayScreenTests
         Assert.False(fnBox().Checked)
     End Sub
 
+    <Fact>
+    Public Sub APhaseWithoutItemInstancesSubmitsItsTemplateItems()
+        Dim frm As CPMainForm = OpenPatient("P005", 1)
+        Dim lstSubmitted As New List(Of String)
+        AddHandler frm.ClinicalPathwayItemSubmited, Sub(clsItems, clsGroups, clsItemIns, clsGroupIns)
+                                                        lstSubmitted.AddRange(clsItems.Select(Function(x) x.content))
+                                                        lstSubmitted.AddRange(clsGroups.Select(Function(x) x.name))
+                                                    End Sub
+        Click(All(Of CPItemCheckBox)(frm).Single(Function(x) x.Text = "尿常规"))
+        Click(Find(Of Control)(frm, "btnSubmit"))
+
+        Assert.Equal({"尿常规", "入院检验"}, lstSubmitted)
+    End Sub
+
     ''' <summary>
     ''' In a group with alternatives a linked item follows and the others are unticked, and an
     ''' unticked alternative needs no reason. A group header ticks its items; an executed item stays

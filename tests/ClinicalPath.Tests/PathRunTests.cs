@@ -163,11 +163,16 @@ namespace 临床路径.Tests
         [Theory]
         [InlineData("doctor")]
         [InlineData("nurse")]
-        public void SelectAllSelectsTheRowsOfTheFirstRowsRunType(string form)
+        public void SelectAllSelectsTheRowsOfTheTickedOrElseTheFirstRowsRunType(string form)
         {
             Form f = Open(form, 1001);
             Find<RadioButton>(f, "rb_selectAll").Checked = true;
             Assert.Equal(new[] { "术前抗菌药物", "阑尾切除术" }, Selected(f));
+            Find<RadioButton>(f, "rb_selectNo").Checked = true;
+            Find<RadioButton>(f, "rb_freeSelect").Checked = true;
+            Row(f, "一级护理", true);
+            Find<RadioButton>(f, "rb_selectAll").Checked = true;
+            Assert.Equal(new[] { "一级护理", "术后观察切口" }, Selected(f));
         }
 
         [Theory]

@@ -242,6 +242,7 @@ namespace 临床路径.PathRun
                 if (rb_selectAll.Checked)
                 {
                     int iType = -1;
+                    foreach (DataRow drOn in dsCPClinicPathRun.Tables[3].Select("sel=1")) iType = Common.ToInt(drOn["iPathRunType"]);
                     DataRow[] drSel = dsCPClinicPathRun.Tables[3].Select("bRunFlag=0 and iTime=" + tabControl1.SelectedTab.Tag.ToString());
                     foreach (DataRow dr1 in drSel)
                     {

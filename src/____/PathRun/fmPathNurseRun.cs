@@ -358,6 +358,7 @@ namespace 临床路径.PathRun
                 if (!rb_selectAll.Checked) return;
 
                 int iOldType = -1;
+                foreach (DataRow drOn in dsCPClinicPathRun.Tables[3].Select("sel=1")) iOldType = QuaroLix.Clients.Commons.Common.ToInt(drOn["iPathRunType"]);
 
                 // Takes only the not yet executed rows of the open stage.
                 DataRow[] drs = dsCPClinicPathRun.Tables[3].Select("bRunFlag=0 and iTime=" + tabControl1.SelectedTab.Tag.ToString());
