@@ -122,34 +122,28 @@ Public Class PathwayScreenTests
         Assert.Equal(1, nClosing)
     End Sub
 
-    <Fact>
-    Public Sub SubmittingHandsTheCheckedItemsToTheHost()
-        Dim frm As CPMainForm = OpenPatient("P001", 1)
+    ''' <summary>
+    ''' A phase instance's own items go over as item instances; P005's phase instance holds none, so its
+    ''' phase's items are shown and go over as items.
+    ''' </summary>
+    <Theory>
+    <InlineData("P001", "凝血功能", "item instance: 凝血功能", "item group instance: 术前检验")>
+    <InlineData("P005", "尿常规", "item: 尿常规", "item group: 入院检验")>
+    Public Sub SubmittingHandsTheCheckedItemsToTheHost(ByVal strPatientID As String, ByVal strItem As String, ByVal strSubmittedItem As String, ByVal strSubmittedGroup As String)
+        Dim frm As CPMainForm = OpenPatient(strPatientID, 1)
         Dim lstSubmitted As New List(Of String)
         AddHandler frm.ClinicalPathwayItemSubmited, Sub(clsItems, clsGroups, clsItemIns, clsGroupIns)
-                                                        lstSubmitted.AddRange(clsItemIns.Select(Function(x) x.contents))
-                                                        lstSubmitted.AddRange(clsGroupIns.Select(Function(x) x.name))
+                                                        lstSubmitted.AddRange(clsItems.Select(Function(x) "item: " & x.content))
+                                                        lstSubmitted.AddRange(clsGroups.Select(Function(x) "item group: " & x.name))
+                                                        lstSubmitted.AddRange(clsItemIns.Select(Function(x) "item instance: " & x.contents))
+                                                        lstSubmitted.AddRange(clsGroupIns.Select(Function(x) "item group instance: " & x.name))
                                                     End Sub
-        Dim fnBox As Func(Of CPItemCheckBox) = Function() All(Of CPItemCheckBox)(frm).Single(Function(x) x.Text = "凝血功能")
+        Dim fnBox As Func(Of CPItemCheckBox) = Function() All(Of CPItemCheckBox)(frm).Single(Function(x) x.Text = strItem)
         Click(fnBox())
         Click(Find(Of Control)(frm, "btnSubmit"))
 
-        Assert.Equal({"凝血功能", "术前检验"}, lstSubmitted)
+        Assert.Equal({strSubmittedItem, strSubmittedGroup}, lstSubmitted)
         Assert.False(fnBox().Checked)
-    End Sub
-
-    <Fact>
-    Public Sub APhaseWithoutItemInstancesSubmitsItsTemplateItems()
-        Dim frm As CPMainForm = OpenPatient("P005", 1)
-        Dim lstSubmitted As New List(Of String)
-        AddHandler frm.ClinicalPathwayItemSubmited, Sub(clsItems, clsGroups, clsItemIns, clsGroupIns)
-                                                        lstSubmitted.AddRange(clsItems.Select(Function(x) x.content))
-                                                        lstSubmitted.AddRange(clsGroups.Select(Function(x) x.name))
-                                                    End Sub
-        Click(All(Of CPItemCheckBox)(frm).Single(Function(x) x.Text = "尿常规"))
-        Click(Find(Of Control)(frm, "btnSubmit"))
-
-        Assert.Equal({"尿常规", "入院检验"}, lstSubmitted)
     End Sub
 
     ''' <summary>
