@@ -414,17 +414,17 @@ Public Class CPItem
             Next
             AddHandler cbHeader.CheckedChanged, AddressOf cbItem_CheckedChanged
         End If
-        ' Ticking in single-choice mode unticks every other non-header box. Unticking leaves the
-        ' others as they are. The event is raised in both cases.
+        ' Ticking in single-choice mode unticks every other non-header box, with its handler
+        ' detached. Unticking leaves the others as they are. The event is raised in both cases.
         If Not _bMultiSelect Then
             If cbTemp.Checked Then
                 For Each objControl As Control In Me.Controls
                     If TypeOf objControl Is CPItemCheckBox Then
                         Dim item As CPItemCheckBox = CType(objControl, CPItemCheckBox)
                         If item.bIsGroupHeader = False AndAlso item.Equals(cbTemp) = False Then
-                            RemoveHandler cbHeader.CheckedChanged, AddressOf cbItem_CheckedChanged
+                            RemoveHandler item.CheckedChanged, AddressOf cbItem_CheckedChanged
                             item.Checked = False
-                            AddHandler cbHeader.CheckedChanged, AddressOf cbItem_CheckedChanged
+                            AddHandler item.CheckedChanged, AddressOf cbItem_CheckedChanged
                         End If
                     End If
                 Next
@@ -726,16 +726,16 @@ Public Class CPItem
             cbHeader.Enabled = False
         End If
 
-        ' Single-choice mode hides the header box behind a plain label 6 px lower. It also covers
-        ' each item box with a radio button at the same place and size, and keeps the box in Tag.
-        ' All state queries still read the hidden boxes.
+        ' Single-choice mode hides the header box, when there is one, behind a plain label 6 px
+        ' lower. It also covers each item box with a radio button at the same place, size, tick
+        ' and lock, and keeps the box in Tag. All state queries still read the hidden boxes.
         If Not _bMultiSelect Then
             Dim lblGroupHeader As New Label
             lblGroupHeader.Text = cbHeader.Text
             lblGroupHeader.Location = New Point(cbHeader.Location.X, cbHeader.Location.Y + 6)
             lblGroupHeader.Font = cbHeader.Font
             lblGroupHeader.Size = cbHeader.Size
-            Controls.Add(lblGroupHeader)
+            If cbHeader.bIsGroupHeader Then Controls.Add(lblGroupHeader)
             cbHeader.Hide()
             Dim lstRadioButton As New List(Of CPItemRadioButton)
             For Each cbItem As CPItemCheckBox In lstItem
@@ -748,6 +748,8 @@ Public Class CPItem
                 rbItem.eEssential = cbItem.eEssential
                 rbItem.StaticForeColor = cbItem.StaticForeColor
                 rbItem.TabIndex = cbItem.TabIndex
+                rbItem.Checked = cbItem.Checked
+                rbItem.bReadOnly = cbItem.bReadOnly
                 rbItem.Tag = cbItem
 
                 AddHandler rbItem.MouseEnter, AddressOf rbItem_MouseEnter

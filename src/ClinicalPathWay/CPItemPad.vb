@@ -44,8 +44,11 @@ Public Class CPItemPad
         Dim nRowHeight As Integer = 0
 
 
-        ' Only when both lists are Nothing or empty does the pad shrink to 0x0 and return, before
-        ' pnlContainer is cleared.
+        ' The items of an earlier bind are disposed, which takes them out of pnlContainer. Only
+        ' when both lists are Nothing or empty does the pad then shrink to 0x0 and return.
+        Do While pnlContainer.Controls.Count > 0
+            pnlContainer.Controls(0).Dispose()
+        Loop
         If ((_clsItemGroupList Is Nothing OrElse _clsItemGroupList.Count <= 0)) Then
             If ((_clsItemGroupInsList Is Nothing OrElse _clsItemGroupInsList.Count <= 0)) Then
                 Me.Size = New Size(0, 0)
@@ -67,8 +70,9 @@ Public Class CPItemPad
                 AddHandler clsCPItem.ItemCheckedChanged, AddressOf clsItem_CheckedChanged
                 AddHandler clsCPItem.ItemExpanded, AddressOf clsItem_ItemExpanded
 
-                ' These settings are copied once per bind. Later changes to the pad's properties,
-                ' other than bExpanded, reach items only on the next BindItemGroupList.
+                ' These settings, and bExpanded after the item is bound, are copied once per bind.
+                ' Later changes to the pad's properties, other than bExpanded, reach items only on
+                ' the next BindItemGroupList.
                 clsCPItem.Location = pntFirst
 
                 clsCPItem.bReadOnly = _bReadOnly
@@ -78,9 +82,10 @@ Public Class CPItemPad
                 clsCPItem.nMaxWidth = _nItemMaxWidth
                 clsCPItem.bShowGroupInfo = True
 
-                ' The wrap test below reads Width and Height after BindDataSource, so it uses the
-                ' item's size as bound.
+                ' The wrap test below reads Width and Height after BindDataSource and bExpanded, so
+                ' it uses the item's size as bound and expanded or collapsed.
                 clsCPItem.BindDataSource(Nothing, _clsItemGroupInsList.Item(i))
+                clsCPItem.bExpanded = _bExpanded
 
                 ' Wrap rule: if the item's right edge passes pnlContainer.Width, it moves to x=7
                 ' on a new row placed below the tallest item of the row so far plus 5. With a
@@ -123,6 +128,7 @@ Public Class CPItemPad
                 clsItem.bShowGroupInfo = True
 
                 clsItem.BindDataSource(_clsItemGroupList.Item(i), Nothing)
+                clsItem.bExpanded = _bExpanded
 
                 If (clsItem.Location.X + clsItem.Width > pnlContainer.Width) Then
                     pntFirst = New Point(pntOrgin.X, pntFirst.Y + nRowHeight + nSpaceAtTop)
@@ -260,8 +266,8 @@ Public Class CPItemPad
         Set(ByVal value As Boolean)
             _bExpanded = value
             For Each control As Control In pnlContainer.Controls
-                ' Pushes the state to items that already exist; items created later take the value
-                ' they set themselves, since BindItemGroupList does not copy _bExpanded.
+                ' Pushes the state to items that already exist; BindItemGroupList gives it to items
+                ' created later.
                 DirectCast(control, CPItem).bExpanded = value
             Next
         End Set

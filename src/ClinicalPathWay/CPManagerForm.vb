@@ -109,7 +109,8 @@ Public Class CPManagerForm
         '默认选择第一个进行中的路径
         For intIndex As Integer = 0 To Me.cmbCPList.Items.Count - 1
             ' Only the first item whose status equals 5 is selected. If none matches, the
-            ' selection stays wherever the rebinding left it and lblCPName keeps its earlier text.
+            ' selection stays wherever the rebinding left it, and lblCPName shows a single
+            ' pathway's name below.
             If CType(Me.cmbCPList.Items(intIndex), IHDWSAccess.IHDExtended.IHDClinicalPathway.PathwayInstance).status = 5 Then
                 ' The handler is detached so that this default selection does not call showCPData;
                 ' it is reattached right after, before the loop exits.
@@ -128,6 +129,7 @@ Public Class CPManagerForm
             Me.lblCPName.Hide()
         ElseIf Me.cmbCPList.Items.Count = 1 Then
             Me.cmbCPList.Hide()
+            Me.lblCPName.Text = CType(Me.cmbCPList.Items(0), IHDWSAccess.IHDExtended.IHDClinicalPathway.PathwayInstance).pathway.name
             Me.lblCPName.Show()
         Else
             Me.cmbCPList.Show()

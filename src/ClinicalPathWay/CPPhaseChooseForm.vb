@@ -119,8 +119,9 @@ Public Class CPPhaseChooseForm
 
         '将回答项回显到界面
         Dim clsQuestions As New IHDWSAccess.IHDExtended.QuestionList
-        ' The current phase instance and its phase must not be Nothing here.
-        clsQuestions.AddRange(clsCurPhaseIns.phase.questions)
+        ' The current phase instance and its phase must not be Nothing here. A phase without
+        ' questions may carry Nothing for them.
+        If Not clsCurPhaseIns.phase.questions Is Nothing Then clsQuestions.AddRange(clsCurPhaseIns.phase.questions)
         Me.clsQuestions = clsQuestions
 
         ' With no questions there is nothing to answer. Suggestions are fetched at once, and the

@@ -429,6 +429,10 @@ Public Class ClinicalPathwayForm
     End Sub
 
     Private Sub showCPItemData(ByVal clsPhase As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase, ByVal clsPhaseInstance As IHDWSAccess.IHDExtended.IHDClinicalPathway.PhaseInstance, ByVal bActivated As Boolean)
+        ' The pads of the earlier view are disposed, which takes them out of the panel.
+        Do While pnlItemPad.Controls.Count > 0
+            pnlItemPad.Controls(0).Dispose()
+        Loop
         pnlItemPad.Controls.Clear()
         ' Runs after the panel is cleared, so the CheckedChanged handler finds no pads to update.
         cbSelectAll.Checked = False
@@ -675,6 +679,7 @@ Public Class ClinicalPathwayForm
                     Next
                 End If
 
+                frm.Dispose()
                 Exit Sub
             End Try
 
@@ -684,6 +689,7 @@ Public Class ClinicalPathwayForm
                 Call showCPItemData(_clsCurPathWayInstance.currentPhaseInstance.phase, _clsCurPathWayInstance.currentPhaseInstance, True)
             End If
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub btnGotoNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGotoNext.Click
@@ -712,9 +718,10 @@ Public Class ClinicalPathwayForm
         End If
 
         Dim clsCurPhaseIns As IHDWSAccess.IHDExtended.IHDClinicalPathway.PhaseInstance = _clsCurPathWayInstance.currentPhaseInstance
-        If Not clsCurPhaseIns Is Nothing AndAlso Not clsCurPhaseIns.phase.toPhases Is Nothing Then
+        If Not clsCurPhaseIns Is Nothing AndAlso Not clsCurPhaseIns.phase.toPhases Is Nothing AndAlso clsCurPhaseIns.phase.toPhases.Length > 0 Then
             ' With more than one next phase, the user picks one in CPPhaseChooseForm, which calls
-            ' gotoNextPhase through PhaseChoosed. With exactly one, it advances directly.
+            ' gotoNextPhase through PhaseChoosed. With exactly one, it advances directly, and with
+            ' none the last phase finishes the pathway.
             If clsCurPhaseIns.phase.toPhases.Length > 1 Then
                 Dim frm As New CPPhaseChooseForm()
                 AddHandler frm.PhaseChoosed, AddressOf gotoNextPhase
@@ -723,6 +730,8 @@ Public Class ClinicalPathwayForm
             ElseIf clsCurPhaseIns.phase.toPhases.Length = 1 Then
                 gotoNextPhase(clsCurPhaseIns, clsCurPhaseIns.phase.toPhases(0))
             End If
+        ElseIf Not clsCurPhaseIns Is Nothing Then
+            gotoNextPhase(clsCurPhaseIns, Nothing)
         End If
     End Sub
 
@@ -772,8 +781,8 @@ Public Class ClinicalPathwayForm
     End Sub
 
     ''' <summary>
-    ''' Raises CPStatusChanged(Exit) before returning True. On a service exception it shows a
-    ''' message and returns False without raising.
+    ''' Raises CPStatusChanged(Exit) before returning True. On a service exception, or when the
+    ''' service reports no success, it shows a message and returns False without raising.
     ''' </summary>
     Public Function ExitPath(ByVal strPatientID As String) As Boolean
         Dim bIsSuccess As Boolean = False
@@ -784,6 +793,11 @@ Public Class ClinicalPathwayForm
 
             Return False
         End Try
+        If Not bIsSuccess Then
+            GlobalFunc.MeDNAMsgBox(Me, "退出临床路径失败！", Nothing, MessageBoxButtons.OK, MessageBoxIcon.Error, "集成医疗终端", MessageBoxDefaultButton.Button1)
+
+            Return False
+        End If
 
         RaiseEvent CPStatusChanged(CPCommonLib.Enum_CPStatus.Exit)
 

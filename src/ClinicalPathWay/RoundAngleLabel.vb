@@ -39,11 +39,11 @@ Public Class RoundAngleLabel
         Dim nR As Integer = m_nRadius
         If nR = -1 Then
             nR = nWidth
-            If nWidth < nHeight Then
+            If nWidth > nHeight Then
                 nR = nHeight
             End If
-            ' The auto radius is a fifth of the longer side: a 101 by 41 client area gives nR =
-            ' 100 / 5 = 20.
+            ' The auto radius is a fifth of the shorter side: a 101 by 41 client area gives nR =
+            ' 40 / 5 = 8.
             nR = nR / 5
         End If
 
@@ -93,6 +93,7 @@ Public Class RoundAngleLabel
         End Get
         Set(ByVal Value As Integer)
             m_nRadius = Value
+            Invalidate()
         End Set
     End Property
 
@@ -103,6 +104,7 @@ Public Class RoundAngleLabel
         End Get
         Set(ByVal Value As System.Drawing.Color)
             m_penLine = New Pen(Value, 1)
+            Invalidate()
         End Set
     End Property
 
@@ -113,6 +115,7 @@ Public Class RoundAngleLabel
         End Get
         Set(ByVal Value As System.Drawing.Color)
             m_brFill = New SolidBrush(Value)
+            Invalidate()
         End Set
     End Property
 

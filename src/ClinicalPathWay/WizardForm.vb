@@ -92,7 +92,7 @@ Public Class WizardForm
         If dgvApplySheet.RowCount > 0 Then
             '首先查看下，如果当前选择行是之后的，那么就不允许
             If dgvApplySheet.CurrentRow Is Nothing OrElse dgvApplySheet.CurrentRow.Index < dgvApplySheet.RowCount - 1 Then
-                For i As Integer = dgvApplySheet.CurrentRow.Index To dgvApplySheet.RowCount - 1
+                For i As Integer = If(dgvApplySheet.CurrentRow Is Nothing, 0, dgvApplySheet.CurrentRow.Index) To dgvApplySheet.RowCount - 1
                     Dim objDgvRow As DataGridViewRow = dgvApplySheet.Rows(i)
                     If objDgvRow.DefaultCellStyle.ForeColor = SystemColors.GrayText Then
                         Continue For
@@ -391,11 +391,11 @@ LOOPEND:
             End If
         End If
         RaiseEvent ApplySheetSelectionChanged(wizEvent)
-        ' On a veto, the last accepted row is reselected with the handler detached, so the
-        ' reselection does not re-enter this handler.
+        ' On a veto, the last accepted row, if it is still in the list, is reselected with the
+        ' handler detached, so the reselection does not re-enter this handler.
         If wizEvent.bCancel = True Then
             RemoveHandler dgvApplySheet.SelectionChanged, AddressOf dgvApplySheet_SelectionChanged
-            Me.dgvApplySheet.Rows(m_nLastDgvIndex).Selected = True
+            If m_nLastDgvIndex >= 0 AndAlso m_nLastDgvIndex < dgvApplySheet.RowCount Then Me.dgvApplySheet.Rows(m_nLastDgvIndex).Selected = True
             AddHandler dgvApplySheet.SelectionChanged, AddressOf dgvApplySheet_SelectionChanged
         Else
             If dgvApplySheet.CurrentRow Is Nothing Then

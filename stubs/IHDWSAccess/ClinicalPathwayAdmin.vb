@@ -139,18 +139,19 @@ Namespace IHDWSAccess.IHDExtended
 
         ''' <summary>
         ''' The call names only the patient: it ends every pathway in progress of the patient, so the one
-        ''' on screen is always among them.
+        ''' on screen is always among them. Without one, it reports no success.
         ''' </summary>
         Public Sub ExitPathway(ByVal strPatientID As String, ByRef bSuccess As Boolean)
             Dim xDoc As XDocument = Load()
-            For Each xInstance As XElement In RunningInstances(xDoc, strPatientID)
+            Dim xInstances As List(Of XElement) = xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@status = "5").ToList()
+            For Each xInstance As XElement In xInstances
                 xInstance.@status = "3"
                 For Each xPhaseIns As XElement In xInstance.Elements("phaseInstance").Where(Function(x) x.@status = "0")
                     xPhaseIns.@status = "2"
                 Next
             Next
             Save(xDoc)
-            bSuccess = True
+            bSuccess = xInstances.Count > 0
         End Sub
 
         Public Sub QueryCommonReasons(ByVal clsReasonList As CommonReasonList)
@@ -216,8 +217,8 @@ Namespace IHDWSAccess.IHDExtended
         End Function
 
         ''' <summary>
-        ''' A phase's toPhases link to the pathway's own phase objects. A last phase has a single
-        ''' Nothing there, which the screens read as the end of the pathway.
+        ''' A phase's toPhases link to the pathway's own phase objects. As from the service, an empty
+        ''' array comes as Nothing: a last phase has no toPhases, a phase without questions no questions.
         ''' </summary>
         Private Shared Function ReadPathway(ByVal xPathway As XElement, ByVal bOnlyBrief As Boolean) As Pathway
             Dim clsPathway As Pathway = Fill(Of Pathway)(xPathway)
@@ -241,7 +242,8 @@ Namespace IHDWSAccess.IHDExtended
             For Each xPhase As XElement In xPathway.Elements("phase")
                 Dim clsPhase As Phase = clsPathway.phases.First(Function(x) x.id = xPhase.@id)
                 clsPhase.toPhases = ToPhaseIDs(xPhase).Select(Function(strID) clsPathway.phases.First(Function(x) x.id = strID)).ToArray()
-                If clsPhase.toPhases.Length = 0 Then clsPhase.toPhases = New Phase() {Nothing}
+                If clsPhase.toPhases.Length = 0 Then clsPhase.toPhases = Nothing
+                If clsPhase.questions.Length = 0 Then clsPhase.questions = Nothing
             Next
             clsPathway.evaluationItems = xPathway.Elements("evaluationItem").Select(Function(x) Fill(Of EvaluationItem)(x)).ToArray()
             Return clsPathway

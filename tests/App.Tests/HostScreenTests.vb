@@ -1,5 +1,6 @@
 Imports System.IO
 Imports ClinicalPathWay
+Imports IHDWSAccess.IHDExtended.IHDClinicalPathway
 
 ''' <summary>
 ''' The screens a host opens: the maintenance tab, the choice of a pathway, the bind wizard and the
@@ -46,6 +47,14 @@ Public Class HostScreenTests
         Assert.Equal(Find(Of RoundAngleLabel)(frm, "lblRecommandedColor").clrFill, dgvPathList.Rows(0).DefaultCellStyle.BackColor)
         Assert.NotEqual(dgvPathList.Rows(0).DefaultCellStyle.BackColor, dgvPathList.Rows(1).DefaultCellStyle.BackColor)
         Assert.Equal("CP01", frm.clsPathway.id)
+
+        ' The legend's rounded shape fills a wide, short label too.
+        Dim lblRecommanded As RoundAngleLabel = Find(Of RoundAngleLabel)(frm, "lblRecommandedColor")
+        lblRecommanded.Size = New Size(200, 30)
+        Using bmp As New Bitmap(200, 30)
+            lblRecommanded.DrawToBitmap(bmp, New Rectangle(0, 0, 200, 30))
+            Assert.Equal(lblRecommanded.clrFill.ToArgb(), bmp.GetPixel(2, 15).ToArgb())
+        End Using
     End Sub
 
     <Fact>
@@ -80,6 +89,28 @@ Public Class HostScreenTests
             Console.SetOut(twConsole)
         End Try
         Assert.Equal({"Pathway chosen: CP03 急性阑尾炎腹腔镜手术临床路径", "Pathway chosen: CP01 急性阑尾炎临床路径", "GotoCPManager: BindCP"}, swOut.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
+    End Sub
+
+    ''' <summary>
+    ''' A host's step with request sheets: 下一步 first moves on to the next sheet, and a host may
+    ''' refuse any selection, the first one included.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSheetListIsWalkedBeforeTheNextStepAndTheHostMayRefuseASelection()
+        Dim frm As New WizardForm
+        Dim lstSheets As New IHDWSAccess.IHDExtended.UnitItemGroupList From {New UnitItemGroup With {.name = "血常规申请单"}, New UnitItemGroup With {.name = "腹部CT申请单"}}
+        frm.NaviInfoList.Add(New WizardElement With {.strTitle = "申请单", .objMain = New VicoLib.VicoForm, .bShowApplySheet = True, .clsApplySheetList = lstSheets})
+        frm.NaviInfoList.Add(New WizardElement With {.strTitle = "完成", .objMain = New VicoLib.VicoForm})
+        Dim lstSelected As New List(Of String)
+        AddHandler frm.ApplySheetSelectionChanged, Sub(e As WizardEventArgs)
+                                                       lstSelected.Add(e.clsCurItemGroup.name)
+                                                       e.bCancel = True
+                                                   End Sub
+        Shown(frm)
+        Find(Of Button)(frm, "btnNext").PerformClick()
+
+        Assert.Equal({"血常规申请单", "腹部CT申请单"}, lstSelected.Distinct())
+        Assert.Equal("取  消", Find(Of Button)(frm, "btnClose").Text)
     End Sub
 
     <Fact>

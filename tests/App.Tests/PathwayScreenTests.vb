@@ -103,6 +103,21 @@ Public Class PathwayScreenTests
         Assert.True(Find(Of Control)(frm, "pnlRemark").Visible)
     End Sub
 
+    ''' <summary>
+    ''' In single-choice mode, as the phase choice uses it, each box is covered by a radio button that
+    ''' shows its tick and lock, and a group without a header gets no header label.
+    ''' </summary>
+    <Fact>
+    Public Sub ASingleChoiceGroupShowsItsBoxesAsRadioButtons()
+        Dim cpItem As New CPItem With {.bMultiSelect = False, .bShowGroupInfo = True, .nMaxWidth = 270}
+        cpItem.BindDataSource(New IHDWSAccess.IHDExtended.UnitItemList, New IHDWSAccess.IHDExtended.UnitItemInstanceList From {New UnitItemInstance With {.contents = "二级护理", .isOptional = "0", .status = "2", .unitItem = New UnitItem}})
+
+        Dim rbItem As CPItemRadioButton = All(Of CPItemRadioButton)(cpItem).Single()
+        Assert.True(rbItem.Checked AndAlso rbItem.bReadOnly)
+        Assert.Empty(All(Of Label)(cpItem).Where(Function(x) x.Visible AndAlso x.Bounds.IntersectsWith(rbItem.Bounds)))
+        cpItem.Dispose()
+    End Sub
+
     <Fact>
     Public Sub CompactModeAndTheCloseButton()
         Dim frm As ClinicalPathwayForm = Shown(New ClinicalPathwayForm)

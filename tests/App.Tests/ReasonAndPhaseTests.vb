@@ -30,13 +30,18 @@ Public Class ReasonAndPhaseTests
         Assert.True(btnReason.Visible)
 
         Dim lstEntries As New List(Of CPReasonItem)
-        Answering(Sub() Click(btnReason), WriteReasons(lstEntries, 1))
+        Dim lstReasons As New List(Of IEnumerable(Of String))
+        Dim frmReason As CPReasonForm = Nothing
+        Answering(Sub() Click(btnReason), WriteReasons(lstEntries, 1, Sub()
+                                                                          lstReasons.AddRange(lstEntries.Select(Function(x) Find(Of ComboBox)(x, "cmbReason").Items.Cast(Of String)().ToList()))
+                                                                          frmReason = CType(lstEntries(0).ParentForm, CPReasonForm)
+                                                                      End Sub))
 
         Assert.Equal({"影像检查", "术前检验", "奥美拉唑 40mg 静滴 每日一次"}, lstEntries.Select(Function(x) x.strTitle))
         Assert.Equal(CPCommonLib.Enum_ReasonType.UnexecuteOrder, lstEntries(0).eReasonType)
-        Assert.Equal({"患者拒绝", "病情变化", "已在外院完成"}, Find(Of ComboBox)(lstEntries(0), "cmbReason").Items.Cast(Of String)())
-        Assert.Equal({"病情需要", "患者要求"}, Find(Of ComboBox)(lstEntries(2), "cmbReason").Items.Cast(Of String)())
-        Assert.False(CType(lstEntries(0).ParentForm, CPReasonForm).bReasonAllWrited)
+        Assert.Equal({"患者拒绝", "病情变化", "已在外院完成"}, lstReasons(0))
+        Assert.Equal({"病情需要", "患者要求"}, lstReasons(2))
+        Assert.False(frmReason.bReasonAllWrited)
         Assert.Equal("患者拒绝", ItemInstance("PHI12.I221").@reason)
         Assert.Equal("2", ItemInstance("PHI12.I222").@reasonType)
         Assert.Equal("患者拒绝", ItemInstance("PHI12.I233").@reason)
@@ -58,12 +63,15 @@ Public Class ReasonAndPhaseTests
     End Sub
 
     ''' <summary>
-    ''' Answers the question, keeps the phases offered (suggested ones marked *), and picks one.
+    ''' Answers the question, if there is one, keeps the phases offered (suggested ones marked *), and
+    ''' picks one.
     ''' </summary>
     Private Shared Function ChoosePhase(ByVal strAnswer As String, ByVal strPhase As String, ByVal lstOffered As List(Of String)) As Action(Of Form)
         Return Sub(frm As Form)
-                   Click(All(Of CPItemRadioButton)(frm).Single(Function(x) x.Text = strAnswer))
-                   Find(Of Button)(frm, "btnAnswer").PerformClick()
+                   If strAnswer IsNot Nothing Then
+                       Click(All(Of CPItemRadioButton)(frm).Single(Function(x) x.Text = strAnswer))
+                       Find(Of Button)(frm, "btnAnswer").PerformClick()
+                   End If
                    Dim dgvPhaseList As DataGridView = Find(Of DataGridView)(frm, "dgvPhaseList")
                    Dim lstRows As List(Of DataGridViewRow) = dgvPhaseList.Rows.Cast(Of DataGridViewRow)().ToList()
                    lstOffered.AddRange(lstRows.Select(Function(x) CStr(x.Cells(0).Value) & If(x.DefaultCellStyle.BackColor = Color.Lime, "*", "")))
@@ -97,6 +105,19 @@ Public Class ReasonAndPhaseTests
         Assert.Equal({"PH1:1", "PH2:1", "PH3:0"}, PhaseInstances("PI1"))
         Assert.Equal("手术日", All(Of CPNode)(frm).Single(Function(x) x.bActivated).clsPhase.name)
         Assert.Equal("手术日", Find(Of Label)(frm, "lblPhaseName").Text)
+    End Sub
+
+    <Fact>
+    Public Sub APhaseWithoutQuestionsOffersItsNextPhasesAtOnce()
+        Dim frm As CPMainForm = OpenPatient("P001", 1)
+        Answering(Sub() Click(Find(Of Control)(frm, "btnReason")), WriteReasons(New List(Of CPReasonItem), 0))
+        Answering(Sub() Click(Find(Of Control)(frm, "btnGotoNext")), Reply(DialogResult.Yes), ChoosePhase("否，先保守治疗", "保守治疗", New List(Of String)))
+        Answering(Sub() Click(Find(Of Control)(frm, "btnReason")), WriteReasons(New List(Of CPReasonItem), 0))
+        Dim lstOffered As New List(Of String)
+        Answering(Sub() Click(Find(Of Control)(frm, "btnGotoNext")), Reply(DialogResult.Yes), ChoosePhase(Nothing, "术后恢复", lstOffered))
+
+        Assert.Equal({"保守治疗", "术后恢复"}, lstOffered)
+        Assert.Equal({"PH1:1", "PH2:1", "PH4:1", "PH5:0"}, PhaseInstances("PI1"))
     End Sub
 
     <Fact>
@@ -153,8 +174,18 @@ Public Class ReasonAndPhaseTests
     <Fact>
     Public Sub TheHostCanExitThePathway()
         Dim frm As CPMainForm = OpenPatient("P002", 1)
+        Dim lstStatus As New List(Of CPCommonLib.Enum_CPStatus)
+        AddHandler frm.CPStatusChanged, Sub(x) lstStatus.Add(x)
         Assert.True(frm.ExitPath("P002"))
         Assert.Equal("3", XDocument.Load(DataFile).Descendants("instance").Single(Function(x) x.@id = "PI2").@status)
+
+        ' With no pathway left in progress the service reports no success.
+        Dim bExited As Boolean = True
+        Dim lstMessages As New List(Of String)
+        Answering(Sub() bExited = frm.ExitPath("P002"), Reply(DialogResult.OK, lstMessages))
+        Assert.False(bExited)
+        Assert.Equal("退出临床路径失败！", lstMessages.Single())
+        Assert.Equal(CPCommonLib.Enum_CPStatus.Exit, lstStatus.Single())
     End Sub
 
 End Class
