@@ -122,8 +122,12 @@ namespace 临床路径.Tests
             Press(f, "btnNew");
             DataRowView added = Focused(f, "gcCPPathItemDict");
             Assert.Equal("101 1 1 101 1", added["cItemCode"] + " " + added["iPathRunType"] + " " + added["iPathType"] + " " + added["No_Dept"] + " " + added["iCreateOpId"]);
+            // A refresh shows the catalogue as it now is.
+            using (QuaroLix.Servers.PathDb db = new QuaroLix.Servers.PathDb())
+                db.ExecuteSqlCmd("INSERT INTO pubAdviceItem VALUES (9, 5, 'H003', '三级护理', 'SJHL', 'SJHL', NULL)");
             Press(f, "btnFlush");
             Assert.DoesNotContain("101", Rows(f, "gcCPPathItemDict", "cItemCode"));
+            Assert.Contains("三级护理", Rows(f, "gcPubAdviceItem", "cName"));
 
             // A new item is named in its cell, which takes typing only while 编辑路径项目 is ticked.
             Press(f, "btnNew");

@@ -188,20 +188,28 @@ namespace 临床路径.Tests
             {
                 staff = Choices(d, "cb_staff");
                 Choose(d, "cb_staff", "陈静");
-                d.UpDateTime.EditValue = DateTime.Today.AddDays(-3).AddHours(9.5);
+                d.UpDateTime.EditValue = DateTime.Today.AddDays(-3).AddHours(14.5);
                 Press(d, "bt_ok");
             }), Reply("执行成功！"));
             Assert.Equal(new[] { "赵敏", "陈静" }, staff);
             foreach (int id in new[] { 100107, 100108 })
-                Assert.Equal(new object[] { 1, 4, DateTime.Today.AddHours(9.5) }, new[] { Convert.ToInt32(Run(id)["bRunFlag"]), Convert.ToInt32(Run(id)["iRunOpId"]), Run(id)["dRunDate"] });
+                Assert.Equal(new object[] { 1, 4, DateTime.Today.AddHours(14.5) }, new[] { Convert.ToInt32(Run(id)["bRunFlag"]), Convert.ToInt32(Run(id)["iRunOpId"]), Run(id)["dRunDate"] });
             Assert.Empty(Selected(f));
+            Assert.Equal(DateTime.Today.ToString("yy-MM-dd") + " 14:30", Grid(f).Rows[0].Cells.Cast<DataGridViewCell>().Single(c => c.OwningColumn.DataPropertyName == "dRunDate").FormattedValue);
         }
 
+        /// <summary>
+        /// The patient keeps the status of one who left (60), and leaves the stages too (-100) when
+        /// the variation was the stage's last open row.
+        /// </summary>
         [Theory]
-        [InlineData("doctor")]
-        [InlineData("nurse")]
-        public void AVariationThatLeavesThePathwayRecordsItOnRowsAndPatientAndCloses(string form)
+        [InlineData("doctor", false, 12)]
+        [InlineData("nurse", false, 12)]
+        [InlineData("doctor", true, -100)]
+        [InlineData("nurse", true, -100)]
+        public void AVariationThatLeavesThePathwayRecordsItOnRowsAndPatientAndCloses(string form, bool lastOpenRow, int editTime)
         {
+            if (lastOpenRow) Sql("UPDATE CPClinicPathRun SET bRunFlag=1 WHERE iTime=12 AND iPathRun<>100105");
             Form f = Open(form, 1001);
             Row(f, "术前抗菌药物", true);
             Answering(() => Press(f, "bt_var"), Dialog<fmChangRun>(d =>
@@ -216,7 +224,7 @@ namespace 临床路径.Tests
             DataRow r = Run(100105);
             Assert.Equal("1 1 2 转外院 3", string.Join(" ", Convert.ToInt32(r["bRunFlag"]), r["iRunOpId"], r["iVariation"], r["cVariation"], r["iVariationResult"]));
             DataRow p = Patient(1001);
-            Assert.Equal("1 1 60 12", string.Join(" ", Convert.ToInt32(p["bQuitFlag"]), p["iQuitOp"], p["iStatus"], p["iEditTime"]));
+            Assert.Equal("1 1 60 " + editTime, string.Join(" ", Convert.ToInt32(p["bQuitFlag"]), p["iQuitOp"], p["iStatus"], p["iEditTime"]));
         }
 
         [Theory]
@@ -330,6 +338,24 @@ namespace 临床路径.Tests
             DataTable t = Select("SELECT iTime, min(date(dPlanDate)) AS d, min(iDays) AS i, max(iDays) AS j FROM CPClinicPathRun WHERE iDiagnoseId=1001 GROUP BY iTime ORDER BY iTime");
             Assert.Equal(new[] { -1, 2, 3, 4 }.Select(n => DateTime.Today.AddDays(n).ToString("yyyy-MM-dd") + (n < 0 ? " 0 0" : " 2 2")), t.Select().Select(r => r["d"] + " " + r["i"] + " " + r["j"]));
             Assert.Equal(new[] { Stages[0], Stages[1] + "延迟2天", Stages[2] + "延迟2天", Stages[3] + "延迟2天" }, Find<TabControl>(f, "tabControl1").TabPages.Cast<TabPage>().Select(p => p.Text));
+        }
+
+        /// <summary>
+        /// A save on a stage that is not the one in progress leaves the patient on the stage in
+        /// progress.
+        /// </summary>
+        [Theory]
+        [InlineData("doctor")]
+        [InlineData("nurse")]
+        public void PostponingThePlanFromAnEarlierStageKeepsThePatientOnTheCurrentOne(string form)
+        {
+            Sql("UPDATE CPClinicPathRun SET bRunFlag=1 WHERE iTime=12; UPDATE CPPatient SET iEditTime=13 WHERE iDiagnoseId=1001");
+            Form f = Open(form, 1001);
+            Find<TabControl>(f, "tabControl1").SelectedIndex = 0;
+            Row(f, "一级护理");
+            Answering(() => Menu(f, "整体延后"), Dialog<fmYanChiDay>(d => Press(d, "bt_ok")), Reply("执行成功！"));
+            DataRow p = Patient(1001);
+            Assert.Equal("13 40", p["iEditTime"] + " " + p["iStatus"]);
         }
 
         [Theory]

@@ -53,9 +53,8 @@ namespace 临床路径.Dict
                 SaveDataSet.Tables[2].TableName = "CPPathItemVSAdviceItem";
                 SaveDataSet.Tables["CPPathItemVSAdviceItem"].PrimaryKey = new[] { SaveDataSet.Tables["CPPathItemVSAdviceItem"].Columns["iPathAdviceId"] };
 
-                PathDb pathClass = new PathDb();
-                pathClass.SaveData(SaveDataSet);
-                pathClass.Dispose();
+                using (PathDb pathClass = new PathDb())
+                    pathClass.SaveData(SaveDataSet);
 
                 // This is reached only after SaveData returns; if it throws, the rows keep their
                 // pending state and the next save sends them again.
@@ -132,13 +131,15 @@ namespace 临床路径.Dict
                 DataRow dr = this.gvCPPathItemDict.GetDataRow(gvCPPathItemDict.FocusedRowHandle);
                 if (dr == null) return;
 
-                fmDeptCheck obj = new fmDeptCheck();
-                // The department is written only when the dialog closes with OK; cancelling leaves
-                // No_Dept unchanged.
-                if (obj.ShowDialog() == DialogResult.OK)
+                using (fmDeptCheck obj = new fmDeptCheck())
                 {
-                    dr["No_Dept"] = obj._DeptId;
-                    dr.EndEdit();
+                    // The department is written only when the dialog closes with OK; cancelling
+                    // leaves No_Dept unchanged.
+                    if (obj.ShowDialog() == DialogResult.OK)
+                    {
+                        dr["No_Dept"] = obj._DeptId;
+                        dr.EndEdit();
+                    }
                 }
             }
             catch (Exception exp)

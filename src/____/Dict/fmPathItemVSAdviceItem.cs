@@ -240,7 +240,6 @@ namespace 临床路径.Dict
         {
             try
             {
-                PathDb pathDb = new PathDb();
                 // The five SELECTs come back as result sets in this order. The TableName
                 // assignments below go by position, so adding, removing or reordering a statement
                 // means changing them to match.
@@ -252,7 +251,8 @@ namespace 临床路径.Dict
 
                 // The whole DataSet is replaced here. Rows added or deleted in the previous one
                 // and not yet written back are dropped.
-                ds = pathDb.ExecuteSelect(sql);
+                using (PathDb pathDb = new PathDb())
+                    ds = pathDb.ExecuteSelect(sql);
                 // Everything below looks tables up by these names, so index 0 must be the
                 // CPPathItemDict result, and so on.
                 ds.Tables[0].TableName = "CPPathItemDict";
@@ -261,9 +261,10 @@ namespace 临床路径.Dict
                 ds.Tables[3].TableName = "pubDictLabItem";
                 ds.Tables[4].TableName = "HRDictBook";
 
-                // From here on the form works only on the DataSet it already holds. Nothing below
-                // may use pathDb.
-                pathDb.Dispose();
+                // From here on the form works only on the DataSet it already holds. The catalogue
+                // views are made anew over its tables, by the first hiding filter or by
+                // refreshGridview.
+                _dvPub = _dvLab = _dvBook = null;
 
                 // The grid binds to a view over the table itself. Rows added to the table in
                 // btnNew_Click therefore show up in the grid and are matched by the quick search.
@@ -384,8 +385,8 @@ namespace 临床路径.Dict
         {
             try
             {
-                // Each view is created only on the first call. Later calls reuse the same view
-                // object, keeping its filter and sort.
+                // Each view is created only on the first call after a load. Later calls reuse the
+                // same view object, keeping its filter and sort.
                 if (_dvPub == null)
                 {
                     _dvPub = new DataView(ds.Tables["pubAdviceItem"]);

@@ -75,9 +75,8 @@ namespace 临床路径.Dict
                     DataTable table2 = dsParam.Tables["CPDictPathItem"];
                     columns = new DataColumn[] { dsParam.Tables["CPDictPathItem"].Columns["iPathAdvice"] };
                     table2.PrimaryKey = columns;
-                    PathDb db = new PathDb();
-                    db.SaveData(dsParam);
-                    db.Dispose();
+                    using (PathDb db = new PathDb())
+                        db.SaveData(dsParam);
                     // Accepting changes only after SaveData returns keeps the pending rows if the
                     // save throws, so a failed save can be retried.
                     this.dsPathItems.AcceptChanges();
@@ -276,7 +275,6 @@ namespace 临床路径.Dict
         {
             try
             {
-                PathDb db = new PathDb();
                 // One batch returns five result sets in a fixed order; the renames below depend on
                 // that order, so a change to the query must keep the index-to-name mapping in
                 // step.
@@ -285,13 +283,13 @@ namespace 临床路径.Dict
                 cmdText = (((cmdText + ";SELECT     ClassPrice, Flag, LabNum, GroupNum, Num, TestClassName, Broworder, Spell, Code, ReportFormat, Sample, ClassPrice AS Expr1, OfficeNum, SampleNum, iLabItemId, bValidFlag, EndDate, EndOpId, cPrintName, bDetailFlag ") + " FROM pubDictLabItem") + " WHERE     (EndDate IS NULL)") + ";select * from CPPathItemDetails";
                 // The whole dataset is replaced, so views built over earlier tables no longer
                 // reflect edits.
-                this.dsPathItems = db.ExecuteSelect(cmdText);
+                using (PathDb db = new PathDb())
+                    this.dsPathItems = db.ExecuteSelect(cmdText);
                 this.dsPathItems.Tables[0].TableName = "CPDictPathItem";
                 this.dsPathItems.Tables[1].TableName = "CPPathItemDict";
                 this.dsPathItems.Tables[2].TableName = "DictDrug";
                 this.dsPathItems.Tables[3].TableName = "pubDictLabItem";
                 this.dsPathItems.Tables[4].TableName = "CPPathItemDetails";
-                db.Dispose();
                 this.txtcPathName.Text = this._drPath["cPathName"].ToString();
                 this.txtcICDName.Text = this._drPath["cICDName"].ToString();
                 // Tabs are built after the tables exist because building them selects the first

@@ -656,7 +656,9 @@ namespace 临床路径.PathRun
         {
             try
             {
-                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null) return;
+                // Only the stage in progress (iEditPage) is checked: a save while another stage is
+                // shown leaves the path where it is.
+                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null || Common.ToInt(tabControl1.SelectedTab.Tag) != iEditPage) return;
                 if (dsCPClinicPathRun == null || dsCPClinicPathRun.Tables == null || dsCPClinicPathRun.Tables.Count < 4) return;
                 DataView dv = new DataView(dsCPClinicPathRun.Tables[3]);
                 // This only acts once every row of the current stage has bRunFlag set, whether it
@@ -670,8 +672,7 @@ namespace 临床路径.PathRun
                     int ipath = 40;
                     // t becomes the next stage's iTime, taken from the next tab's Tag, and the
                     // status stays 40. On the last tab t is -88 and the status is 70. The -100
-                    // default, which marks the path as exited, is kept only if neither branch
-                    // matches.
+                    // default, which marks the path as exited, is what a quit gives below.
                     if (tabControl1.SelectedIndex + 1 < tabControl1.TabPages.Count)
                     {
                         t = Common.ToInt(tabControl1.TabPages[tabControl1.SelectedIndex + 1].Tag);
@@ -691,6 +692,13 @@ namespace 临床路径.PathRun
                     {
                         t = -99;//路径终止
                         ipath = 80;
+                    }
+                    // A quit, saved just before with status 60, keeps that status, and the path
+                    // takes the exit value.
+                    if (Common.ToBoolean(dsCPClinicPathRun.Tables[0].Rows[0]["bQuitFlag"]))
+                    {
+                        t = -100;
+                        ipath = 60;
                     }
                     //对延后的执行点进行加入 1、查询出延后的执行项
                     string s11 = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1";
@@ -774,10 +782,10 @@ namespace 临床路径.PathRun
                     iEditPage = t;
                     gridColumn9.Visible = false;
                     groupBox2.Visible = false;
-                    // The selection only moves to the next tab when the status is not 80. Moving
-                    // fires tabControl1_SelectedIndexChanged, which makes the new stage editable
-                    // because iEditPage has just been set to t.
-                    if (ipath != 80 && ipath != 100)//路径结束或终止
+                    // The selection only moves to the next tab when the status is not 80 or 70.
+                    // Moving fires tabControl1_SelectedIndexChanged, which makes the new stage
+                    // editable because iEditPage has just been set to t.
+                    if (ipath != 80 && ipath != 70)//路径结束或终止
                     {
                         tabControl1.SelectedIndex = tabControl1.SelectedIndex + 1;
                     }
@@ -793,7 +801,7 @@ namespace 临床路径.PathRun
         {
             try
             {
-                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null) return;
+                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null || Common.ToInt(tabControl1.SelectedTab.Tag) != iEditPage) return;
                 if (dsCPClinicPathRun == null || dsCPClinicPathRun.Tables == null || dsCPClinicPathRun.Tables.Count < 4) return;
                 DataView dv = new DataView(dsCPClinicPathRun.Tables[3]);
                 dv.RowFilter = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and bRunFlag=0";
@@ -818,6 +826,11 @@ namespace 临床路径.PathRun
                     {
                         t = -99;//路径终止
                         ipath = 80;
+                    }
+                    if (Common.ToBoolean(dsCPClinicPathRun.Tables[0].Rows[0]["bQuitFlag"]))
+                    {
+                        t = -100;
+                        ipath = 60;
                     }
                     //对延后的执行点进行加入 1、查询出延后的执行项
                     var dr = gridView1.GetDataRow(gridView1.FocusedRowHandle);
@@ -894,7 +907,7 @@ namespace 临床路径.PathRun
                     iEditPage = t;
                     gridColumn9.Visible = false;
                     groupBox2.Visible = false;
-                    if (ipath != 80 && ipath != 100)//路径结束或终止
+                    if (ipath != 80 && ipath != 70)//路径结束或终止
                     {
                         tabControl1.SelectedIndex = tabControl1.SelectedIndex + 1;
                     }
@@ -1039,6 +1052,7 @@ namespace 临床路径.PathRun
                 fmYanChiDay fm = new fmYanChiDay();
                 // The focused row must exist, since its iInDays is the cut-off.
                 DataRow dr1 = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (dr1 == null) return;
                 if (fm.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow t in dr)
@@ -1096,6 +1110,7 @@ namespace 临床路径.PathRun
             {
                 if (gridView1.RowCount < 1) return;
                 DataRow dr = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (dr == null) return;
                 // Only rows with no run date yet can take this deviation. A row that has already
                 // been run is ignored.
                 if (!(dr["dRunDate"].ToString() == ""))//选择此项之后则不出此现象
@@ -1211,6 +1226,7 @@ namespace 临床路径.PathRun
             try
             {
                 var dr = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (dr == null) return;
                 // Marks the focused row as run only if it has no run date yet. Time and operator
                 // come from fmRunStaff as in bt_Run_Click.
                 if (!(dr["dRunDate"].ToString() == ""))

@@ -810,7 +810,7 @@ namespace 临床路径.PathRun
             // gridColumn11
             // 
             this.gridColumn11.Caption = "执行时间";
-            this.gridColumn11.DisplayFormat.FormatString = "yy-MM-dd hh:mm";
+            this.gridColumn11.DisplayFormat.FormatString = "yy-MM-dd HH:mm";
             this.gridColumn11.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime;
             this.gridColumn11.FieldName = "dRunDate";
             this.gridColumn11.Name = "gridColumn11";

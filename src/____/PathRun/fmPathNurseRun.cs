@@ -823,7 +823,9 @@ namespace 临床路径.PathRun
         {
             try
             {
-                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null) return;
+                // Only the stage in progress (iEditPage) is checked: a save while another stage is
+                // shown leaves the pathway where it is.
+                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null || QuaroLix.Clients.Commons.Common.ToInt(tabControl1.SelectedTab.Tag) != iEditPage) return;
 
                 if (dsCPClinicPathRun == null || dsCPClinicPathRun.Tables == null || dsCPClinicPathRun.Tables.Count < 4) return;
 
@@ -840,7 +842,7 @@ namespace 临床路径.PathRun
                     int iTime = -100;
                     // Defaults: the next tab's iTime with status 40. The last tab gives -88 with
                     // status 70. Any terminated row gives -99 with status 80, which overrides the
-                    // other two.
+                    // other two, and a quit -100 with its status 60, which overrides them all.
                     int iStatus = 40;
                     if (tabControl1.SelectedIndex + 1 < tabControl1.TabPages.Count)
                     {
@@ -859,6 +861,11 @@ namespace 临床路径.PathRun
                     {
                         iTime = -99;
                         iStatus = 80;
+                    }
+                    if (QuaroLix.Clients.Commons.Common.ToBoolean(dsCPClinicPathRun.Tables[0].Rows[0]["bQuitFlag"]))
+                    {
+                        iTime = -100;
+                        iStatus = 60;
                     }
 
 
@@ -952,10 +959,9 @@ namespace 临床路径.PathRun
                     iEditPage = iTime;
                     gridColumn9.Visible = false;
                     groupBox2.Visible = false;
-                    // Status 80 stops on the current tab. The index is moved only inside tab
-                    // range: the last tab sets status 70, which also advances the index and goes
-                    // past the last tab.
-                    if (iStatus != 80 && iStatus != 100)
+                    // Status 80 stops on the current tab, and so does the last tab's status 70, so
+                    // the index is moved only inside tab range.
+                    if (iStatus != 80 && iStatus != 70)
                     {
                         tabControl1.SelectedIndex = tabControl1.SelectedIndex + 1;
                     }
@@ -974,7 +980,7 @@ namespace 临床路径.PathRun
         {
             try
             {
-                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null) return;
+                if (tabControl1.SelectedTab == null || tabControl1.SelectedTab.Tag == null || QuaroLix.Clients.Commons.Common.ToInt(tabControl1.SelectedTab.Tag) != iEditPage) return;
 
                 if (dsCPClinicPathRun == null || dsCPClinicPathRun.Tables == null || dsCPClinicPathRun.Tables.Count < 4) return;
 
@@ -1006,6 +1012,11 @@ namespace 临床路径.PathRun
                     {
                         iTime = -99;
                         iStatus = 80;
+                    }
+                    if (QuaroLix.Clients.Commons.Common.ToBoolean(dsCPClinicPathRun.Tables[0].Rows[0]["bQuitFlag"]))
+                    {
+                        iTime = -100;
+                        iStatus = 60;
                     }
 
 
@@ -1087,7 +1098,7 @@ namespace 临床路径.PathRun
                     iEditPage = iTime;
                     gridColumn9.Visible = false;
                     groupBox2.Visible = false;
-                    if (iStatus != 80 && iStatus != 100)
+                    if (iStatus != 80 && iStatus != 70)
                     {
                         tabControl1.SelectedIndex = tabControl1.SelectedIndex + 1;
                     }
@@ -1245,6 +1256,7 @@ namespace 临床路径.PathRun
 
                 fmYanChiDay fm = new fmYanChiDay();
                 DataRow drs1 = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (drs1 == null) return;
                 if (fm.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow dr in drs)
@@ -1310,6 +1322,7 @@ namespace 临床路径.PathRun
             {
                 if (gridView1.RowCount < 1) return;
                 DataRow dr = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (dr == null) return;
                 // An empty string here means the row has no run date.
                 if (dr["dRunDate"].ToString() != "") return;
 
@@ -1438,6 +1451,7 @@ namespace 临床路径.PathRun
             {
 
                 DataRow dr = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (dr == null) return;
                 if (dr["dRunDate"].ToString() != "") return;
 
                 fmRunStaff fmRun = new fmRunStaff(QuaroLix.Clients.Commons.Common.ToInt(dr["iPathRunType"]));
@@ -2260,7 +2274,7 @@ namespace 临床路径.PathRun
             // gridColumn11
             // 
             this.gridColumn11.Caption = "执行时间";
-            this.gridColumn11.DisplayFormat.FormatString = "yy-MM-dd hh:mm";
+            this.gridColumn11.DisplayFormat.FormatString = "yy-MM-dd HH:mm";
             this.gridColumn11.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime;
             this.gridColumn11.FieldName = "dRunDate";
             this.gridColumn11.Name = "gridColumn11";
