@@ -56,8 +56,6 @@ Public Class CPItemPad
             End If
         End If
 
-        pnlContainer.Controls.Clear()
-
         Dim clsCPItem As CPItem
         ' The instance list wins: the group list is laid out only when there are no group
         ' instances.

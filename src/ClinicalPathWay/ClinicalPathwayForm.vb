@@ -433,7 +433,6 @@ Public Class ClinicalPathwayForm
         Do While pnlItemPad.Controls.Count > 0
             pnlItemPad.Controls(0).Dispose()
         Loop
-        pnlItemPad.Controls.Clear()
         ' Runs after the panel is cleared, so the CheckedChanged handler finds no pads to update.
         cbSelectAll.Checked = False
 

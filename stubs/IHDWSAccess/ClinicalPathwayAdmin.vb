@@ -143,7 +143,7 @@ Namespace IHDWSAccess.IHDExtended
         ''' </summary>
         Public Sub ExitPathway(ByVal strPatientID As String, ByRef bSuccess As Boolean)
             Dim xDoc As XDocument = Load()
-            Dim xInstances As List(Of XElement) = xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@status = "5").ToList()
+            Dim xInstances As List(Of XElement) = InstancesInProgress(xDoc, strPatientID)
             For Each xInstance As XElement In xInstances
                 xInstance.@status = "3"
                 For Each xPhaseIns As XElement In xInstance.Elements("phaseInstance").Where(Function(x) x.@status = "0")
@@ -179,8 +179,12 @@ Namespace IHDWSAccess.IHDExtended
             Return xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@visitID = strVisitID).ToList()
         End Function
 
+        Private Shared Function InstancesInProgress(ByVal xDoc As XDocument, ByVal strPatientID As String) As List(Of XElement)
+            Return xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@status = "5").ToList()
+        End Function
+
         Private Shared Function RunningInstances(ByVal xDoc As XDocument, ByVal strPatientID As String) As List(Of XElement)
-            Dim xInstances As List(Of XElement) = xDoc.Root.Elements("instance").Where(Function(x) x.@patientID = strPatientID AndAlso x.@status = "5").ToList()
+            Dim xInstances As List(Of XElement) = InstancesInProgress(xDoc, strPatientID)
             If xInstances.Count = 0 Then Throw New CIHDWSException(String.Format("病人{0}没有进行中的临床路径！", strPatientID))
             Return xInstances
         End Function
