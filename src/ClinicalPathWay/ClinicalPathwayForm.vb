@@ -326,7 +326,7 @@ Public Class ClinicalPathwayForm
             ' strStatusSupported starts as "4". If it still converts to 4 after the query, the
             ' list is cleared and nothing is drawn. A non-numeric value throws on the conversion
             ' to Double, outside any Try.
-            Dim strStatusSupported As String = CType(4, String)
+            Dim strStatusSupported As String = CStr(CPCommonLib.Enum_CPStatus.NotBind)
             Try
                 GlobalType.IHDObject.clsClinicalPathwayAdmin.QueryPatientPathwayStatus(m_stPatientInfo.strPatientID, m_stVisitInfo.struINPVisitInfo.nVisitID.ToString, strStatusSupported)
             Catch ex As Exception
@@ -335,7 +335,7 @@ Public Class ClinicalPathwayForm
                 _clsPathWayInstanceList = Nothing
                 Return Nothing
             End Try
-            If CType(strStatusSupported, Double) = 4 Then
+            If CType(strStatusSupported, Double) = CPCommonLib.Enum_CPStatus.NotBind Then
                 _clsPathWayInstanceList = Nothing
                 Return _clsPathWayInstanceList
             End If
@@ -402,7 +402,7 @@ Public Class ClinicalPathwayForm
         ' The buttons stay visible and the items editable only when the instance status is 5; any
         ' other status shows the phase read-only.
         If bShowCurPhase AndAlso Not clsPathWayInstance.currentPhaseInstance Is Nothing Then
-            If clsPathWayInstance.status <> 5 Then
+            If clsPathWayInstance.status <> CPCommonLib.Enum_CPStatus.Progressing Then
                 btnGotoNext.Hide()
                 btnExitPath.Hide()
             Else
@@ -411,7 +411,7 @@ Public Class ClinicalPathwayForm
             End If
 
             Dim bExecuted As Boolean = False
-            If clsPathWayInstance.status = 5 Then bExecuted = True
+            If clsPathWayInstance.status = CPCommonLib.Enum_CPStatus.Progressing Then bExecuted = True
             showCPItemData(clsPathWayInstance.currentPhaseInstance.phase, clsPathWayInstance.currentPhaseInstance, bExecuted)
         Else
             ' Without bShowCurPhase, only the graph is shown and the item area is hidden.
@@ -422,7 +422,7 @@ Public Class ClinicalPathwayForm
     Private Sub pnlCPPad_CPNodeClicked(ByVal clsNode As ClinicalPathWay.CPNode) Handles pnlCPPad.CPNodeClicked
         Dim bActivated As Boolean = False
         ' A node's items are editable only if the instance status is 5 and the node is activated.
-        If Not _clsCurPathWayInstance Is Nothing AndAlso _clsCurPathWayInstance.status = 5 AndAlso clsNode.bActivated = True Then
+        If Not _clsCurPathWayInstance Is Nothing AndAlso _clsCurPathWayInstance.status = CPCommonLib.Enum_CPStatus.Progressing AndAlso clsNode.bActivated = True Then
             bActivated = True
         End If
         showCPItemData(clsNode.clsPhase, clsNode.clsPhaseIns, bActivated)
@@ -634,7 +634,7 @@ Public Class ClinicalPathwayForm
                 ' reason. Unchecked groups with isOptional = 0 and checked groups with isOptional
                 ' = 3 are collected when that reason is empty.
                 For Each clsItemGroupIns As Global.IHDWSAccess.IHDExtended.IHDClinicalPathway.UnitItemGroupInstance In .clsUnCheckedItemGroupInsList
-                    If Not clsItemGroupIns.unitItemIns Is Nothing AndAlso clsItemGroupIns.unitItemIns.Length > 0 AndAlso clsItemGroupIns.unitItemIns(0).isOptional = 0 AndAlso String.IsNullOrEmpty(clsItemGroupIns.unitItemIns(0).reason) Then
+                    If Not clsItemGroupIns.unitItemIns Is Nothing AndAlso clsItemGroupIns.unitItemIns.Length > 0 AndAlso clsItemGroupIns.unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.Essential AndAlso String.IsNullOrEmpty(clsItemGroupIns.unitItemIns(0).reason) Then
                         clsItemGroupInsList.Add(clsItemGroupIns)
                     End If
                 Next
@@ -643,7 +643,7 @@ Public Class ClinicalPathwayForm
         For Each ctrl As Control In Me.pnlItemPad.Controls
             With CType(ctrl, CPItemPad)
                 For Each clsItemGroupIns As Global.IHDWSAccess.IHDExtended.IHDClinicalPathway.UnitItemGroupInstance In .clsAllCheckedItemGroupInsList
-                    If Not clsItemGroupIns.unitItemIns Is Nothing AndAlso clsItemGroupIns.unitItemIns.Length > 0 AndAlso clsItemGroupIns.unitItemIns(0).isOptional = 3 AndAlso String.IsNullOrEmpty(clsItemGroupIns.unitItemIns(0).reason) Then
+                    If Not clsItemGroupIns.unitItemIns Is Nothing AndAlso clsItemGroupIns.unitItemIns.Length > 0 AndAlso clsItemGroupIns.unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.OutOfPath AndAlso String.IsNullOrEmpty(clsItemGroupIns.unitItemIns(0).reason) Then
                         clsItemGroupInsList.Add(clsItemGroupIns)
                     End If
                 Next
@@ -736,11 +736,11 @@ Public Class ClinicalPathwayForm
 
     Private Sub gotoNextPhase(ByVal clsCurPhaseIns As IHDWSAccess.IHDExtended.IHDClinicalPathway.PhaseInstance, ByVal clsPhase As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase)
         Dim clsCPResult As New IHDWSAccess.IHDExtended.IHDClinicalPathway.ExecutionResult
-        Dim strNewCPInstanceID As String = Nothing
+        Dim strNextPhaseID As String = Nothing
         ' The target phase id, or Nothing when no phase was given.
-        If Not clsPhase Is Nothing Then strNewCPInstanceID = clsPhase.id
+        If Not clsPhase Is Nothing Then strNextPhaseID = clsPhase.id
         Try
-            GlobalType.IHDObject.clsClinicalPathwayAdmin.ExecuteToNextPhase(m_stPatientInfo.strPatientID, clsCurPhaseIns, strNewCPInstanceID, clsCPResult)
+            GlobalType.IHDObject.clsClinicalPathwayAdmin.ExecuteToNextPhase(m_stPatientInfo.strPatientID, clsCurPhaseIns, strNextPhaseID, clsCPResult)
         Catch ex As Exception
             GlobalFunc.MeDNAMsgBox(Me, "临床路径出错，未能进入下一步骤！", GlobalFunc.GetIHDWSExceptionString(ex), MessageBoxButtons.OK, MessageBoxIcon.Error, "集成医疗终端", MessageBoxDefaultButton.Button1)
 
@@ -820,9 +820,9 @@ Public Class ClinicalPathwayForm
                 If clsCPItemPad.clsUnCheckedItems.Count <= 0 Then
                     If Not clsCPItemPad.clsUnCheckedItemIns Is Nothing AndAlso clsCPItemPad.clsUnCheckedItemIns.Count > 0 Then
                         For Each clsItemIns As Global.IHDWSAccess.IHDExtended.IHDClinicalPathway.UnitItemInstance In clsCPItemPad.clsUnCheckedItemIns
-                            If clsItemIns.isOptional = 0 AndAlso String.IsNullOrEmpty(clsItemIns.reason) Then
+                            If clsItemIns.isOptional = CPCommonLib.Enum_OptionalIndicator.Essential AndAlso String.IsNullOrEmpty(clsItemIns.reason) Then
                                 If clsItemIns.attrItems Is Nothing = False AndAlso clsItemIns.attrItems.Length > 0 Then
-                                    If Not clsItemIns.attrItems(0) Is Nothing AndAlso clsItemIns.attrItems(0).description = "#ALTERNATIVE#" Then Continue For
+                                    If Not clsItemIns.attrItems(0) Is Nothing AndAlso clsItemIns.attrItems(0).description = CPCommonLib.CONST_STRING_ALTERNATIVE Then Continue For
                                 End If
 
                                 bVisibleTmp = True
@@ -831,7 +831,7 @@ Public Class ClinicalPathwayForm
                         Next
                     ElseIf Not clsCPItemPad.clsAllCheckedItemIns Is Nothing AndAlso clsCPItemPad.clsAllCheckedItemIns.Count > 0 Then
                         For Each clsItemIns As Global.IHDWSAccess.IHDExtended.IHDClinicalPathway.UnitItemInstance In clsCPItemPad.clsAllCheckedItemIns
-                            If clsItemIns.isOptional = 3 AndAlso String.IsNullOrEmpty(clsItemIns.reason) Then
+                            If clsItemIns.isOptional = CPCommonLib.Enum_OptionalIndicator.OutOfPath AndAlso String.IsNullOrEmpty(clsItemIns.reason) Then
                                 bVisibleTmp = True
                                 Exit For
                             End If
