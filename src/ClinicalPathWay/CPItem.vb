@@ -307,7 +307,7 @@ Public Class CPItem
                                     If cbItem2.Checked OrElse (Not cbItem2.clsUnitItemIns Is Nothing AndAlso Not String.IsNullOrEmpty(cbItem2.clsUnitItemIns.reason)) Then
                                         Dim clsAttrList As New IHDWSAccess.IHDExtended.AttrItemList
                                         Dim clsAttr As New IHDWSAccess.IHDExtended.IHDClinicalPathway.AttrItem
-                                        clsAttr.description = "#ALTERNATIVE#"
+                                        clsAttr.description = CPCommonLib.CONST_STRING_ALTERNATIVE
                                         clsAttrList.Add(clsAttr)
                                         cbItem.clsUnitItemIns.attrItems = clsAttrList.ToArray
                                     End If
@@ -572,8 +572,8 @@ Public Class CPItem
                 If clsItemInsList(i).unitItem Is Nothing Then
                     cbHeader.eEssential = CPCommonLib.Enum_OptionalIndicator.OutOfPath
                     cbItem.eEssential = CPCommonLib.Enum_OptionalIndicator.OutOfPath
-                    clsItemInsList(i).isOptional = CStr(3)
-                ElseIf CDbl(clsItemInsList(i).isOptional) = 1 Then
+                    clsItemInsList(i).isOptional = CStr(CPCommonLib.Enum_OptionalIndicator.OutOfPath)
+                ElseIf CDbl(clsItemInsList(i).isOptional) = CPCommonLib.Enum_OptionalIndicator.Optional Then
                     cbItem.eEssential = CPCommonLib.Enum_OptionalIndicator.Optional
                 Else
                     cbHeader.eEssential = CPCommonLib.Enum_OptionalIndicator.Essential
@@ -664,7 +664,7 @@ Public Class CPItem
             End If
             For i As Integer = 0 To clsItemList.Count - 1
                 Dim cbItem As New CPItemCheckBox
-                If CDbl(clsItemList(i).isOptional) = 1 Then
+                If CDbl(clsItemList(i).isOptional) = CPCommonLib.Enum_OptionalIndicator.Optional Then
                     cbItem.eEssential = CPCommonLib.Enum_OptionalIndicator.Optional
                 Else
                     cbHeader.eEssential = CPCommonLib.Enum_OptionalIndicator.Essential
@@ -834,14 +834,14 @@ Public Class CPItem
     ''' Forwards to the box handler with the hidden box as sender.
     ''' </summary>
     Private Sub rbItem_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim objChecked As CPItemRadioButton = CType(sender, CPItemRadioButton)
-        cbItem_MouseEnter(objChecked.Tag, e)
+        Dim rbItem As CPItemRadioButton = CType(sender, CPItemRadioButton)
+        cbItem_MouseEnter(rbItem.Tag, e)
     End Sub
     Private Sub rbItem_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim objChecked As CPItemRadioButton = CType(sender, CPItemRadioButton)
+        Dim rbItem As CPItemRadioButton = CType(sender, CPItemRadioButton)
         ' Copying the radio state into the hidden box runs cbItem_CheckedChanged. That raises
         ' ItemCheckedChanged with the box as sender, for unticking as well as ticking.
-        CType(objChecked.Tag, CPItemCheckBox).Checked = objChecked.Checked
+        CType(rbItem.Tag, CPItemCheckBox).Checked = rbItem.Checked
     End Sub
 End Class
 End Namespace
