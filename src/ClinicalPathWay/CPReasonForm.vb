@@ -77,10 +77,10 @@ Public Class CPReasonForm
             ' Each heading is drawn once, for the first group of its kind. The first item's
             ' isOptional decides it: 0 gives the required heading and 3 gives the new heading.
             ' Empty groups and other values get no heading.
-            If (Not bNeccessaryTileHasWrited) AndAlso clsItemGroupInsList(i).unitItemIns.Count > 0 AndAlso clsItemGroupInsList(i).unitItemIns(0).isOptional = 0 Then
+            If (Not bNeccessaryTileHasWrited) AndAlso clsItemGroupInsList(i).unitItemIns.Count > 0 AndAlso clsItemGroupInsList(i).unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.Essential Then
                 strItemOptional = " 必 选 项 目"
                 bNeccessaryTileHasWrited = True
-            ElseIf (Not bUnNeccessaryTileHasWrited) AndAlso clsItemGroupInsList(i).unitItemIns.Count > 0 AndAlso clsItemGroupInsList(i).unitItemIns(0).isOptional = 3 Then
+            ElseIf (Not bUnNeccessaryTileHasWrited) AndAlso clsItemGroupInsList(i).unitItemIns.Count > 0 AndAlso clsItemGroupInsList(i).unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.OutOfPath Then
                 strItemOptional = " 新 增 项 目"
                 bUnNeccessaryTileHasWrited = True
             End If
@@ -137,9 +137,9 @@ Public Class CPReasonForm
                 If clsCommenReasonList.Count > 0 Then
                     clsReasonItem.clsCommonReasonList = clsCommenReasonList
                     If clsItemGroupInsList(i).unitItemIns.Count > 0 Then
-                        If clsItemGroupInsList(i).unitItemIns(0).isOptional = 0 Then '漏执行
+                        If clsItemGroupInsList(i).unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.Essential Then '漏执行
                             clsReasonItem.eReasonType = CPCommonLib.Enum_ReasonType.UnexecuteOrder
-                        ElseIf clsItemGroupInsList(i).unitItemIns(0).isOptional = 3 Then '新增
+                        ElseIf clsItemGroupInsList(i).unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.OutOfPath Then '新增
                             clsReasonItem.eReasonType = CPCommonLib.Enum_ReasonType.NewOrder
                         End If
                     End If
@@ -147,11 +147,11 @@ Public Class CPReasonForm
                     clsReasonItem.bReasonDictEnable = False
                 End If
 
-                Dim clsUnitItemGroupInsList As New UnitItemInstanceList
-                clsUnitItemGroupInsList.AddRange(clsItemGroupInsList(i).unitItemIns)
+                Dim clsUnitItemInsList As New UnitItemInstanceList
+                clsUnitItemInsList.AddRange(clsItemGroupInsList(i).unitItemIns)
                 ' btnOK_Click relies on a non-Nothing Tag to tell group entries from single-item
                 ' entries.
-                clsReasonItem.Tag = clsUnitItemGroupInsList
+                clsReasonItem.Tag = clsUnitItemInsList
                 ' An entry that would overrun the panel width wraps to the left margin, one entry
                 ' height plus 10 lower.
                 If clsReasonItem.Location.X + clsReasonItem.Width > pnlReasonItemPad.Width Then
@@ -175,9 +175,9 @@ Public Class CPReasonForm
                     If clsCommenReasonList.Count > 0 Then
                         clsReasonItem.clsCommonReasonList = clsCommenReasonList
                         If clsItemGroupInsList(i).unitItemIns.Count > 0 Then
-                            If clsItemGroupInsList(i).unitItemIns(0).isOptional = 0 Then '漏执行
+                            If clsItemGroupInsList(i).unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.Essential Then '漏执行
                                 clsReasonItem.eReasonType = CPCommonLib.Enum_ReasonType.UnexecuteOrder
-                            ElseIf clsItemGroupInsList(i).unitItemIns(0).isOptional = 3 Then '新增
+                            ElseIf clsItemGroupInsList(i).unitItemIns(0).isOptional = CPCommonLib.Enum_OptionalIndicator.OutOfPath Then '新增
                                 clsReasonItem.eReasonType = CPCommonLib.Enum_ReasonType.NewOrder
                             End If
                         End If
