@@ -111,7 +111,7 @@ Public Class CPManagerForm
             ' Only the first item whose status equals 5 is selected. If none matches, the
             ' selection stays wherever the rebinding left it, and lblCPName shows a single
             ' pathway's name below.
-            If CType(Me.cmbCPList.Items(intIndex), IHDWSAccess.IHDExtended.IHDClinicalPathway.PathwayInstance).status = 5 Then
+            If CType(Me.cmbCPList.Items(intIndex), IHDWSAccess.IHDExtended.IHDClinicalPathway.PathwayInstance).status = Enum_CPStatus.Progressing Then
                 ' The handler is detached so that this default selection does not call showCPData;
                 ' it is reattached right after, before the loop exits.
                 RemoveHandler Me.cmbCPList.SelectedIndexChanged, AddressOf cmbCPList_SelectedIndexChanged
