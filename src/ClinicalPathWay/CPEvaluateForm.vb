@@ -11,14 +11,14 @@ Public Class CPEvaluateForm
             For Each oUnitItemInstance As UnitItemInstance In Me.cblEvaluateItems.clsCheckedItemIns
                 Dim oResult As EvaluationResult = New EvaluationResult()
                 oResult.evalID = oUnitItemInstance.id
-                oResult.result = CStr(1)
+                oResult.result = "1"
                 oResult.comments = Me.txtComments.Text
                 oResults.Add(oResult)
             Next
             For Each oUnitItemInstance As UnitItemInstance In Me.cblEvaluateItems.clsUnCheckedItemIns
                 Dim oResult As EvaluationResult = New EvaluationResult
                 oResult.evalID = oUnitItemInstance.id
-                oResult.result = CStr(0)
+                oResult.result = "0"
                 oResult.comments = Me.txtComments.Text
                 oResults.Add(oResult)
             Next
