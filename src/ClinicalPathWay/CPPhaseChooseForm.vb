@@ -62,12 +62,12 @@ Public Class CPPhaseChooseForm
                 If Question Is Nothing Then Continue For
                 Dim clsItemInsList As IHDWSAccess.IHDExtended.UnitItemInstanceList = New IHDWSAccess.IHDExtended.UnitItemInstanceList
                 If Not Question.options Is Nothing Then
-                    For Each option1 As IHDWSAccess.IHDExtended.IHDClinicalPathway.[Option] In Question.options
-                        If option1 Is Nothing Then Continue For
+                    For Each clsOption As IHDWSAccess.IHDExtended.IHDClinicalPathway.[Option] In Question.options
+                        If clsOption Is Nothing Then Continue For
                         Dim clsItemIns As IHDWSAccess.IHDExtended.IHDClinicalPathway.UnitItemInstance = New IHDWSAccess.IHDExtended.IHDClinicalPathway.UnitItemInstance
-                        clsItemIns.id = option1.id
-                        clsItemIns.contents = option1.contents
-                        clsItemIns.itemCode = option1.value
+                        clsItemIns.id = clsOption.id
+                        clsItemIns.contents = clsOption.contents
+                        clsItemIns.itemCode = clsOption.value
                         clsItemInsList.Add(clsItemIns)
                     Next
                 End If
@@ -170,13 +170,13 @@ Public Class CPPhaseChooseForm
 
         '显示步骤列表
         dgvPhaseList.Rows.Clear()
-        For Each PhaseIns As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase In clsPhaseCollection
+        For Each SuggestedPhase As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase In clsPhaseCollection
             Dim nIndex As Integer = dgvPhaseList.Rows.Add()
-            dgvPhaseList.Rows(nIndex).Cells(colPhaseName.Index).Value = PhaseIns.name
+            dgvPhaseList.Rows(nIndex).Cells(colPhaseName.Index).Value = SuggestedPhase.name
             '设置颜色
             dgvPhaseList.Rows(nIndex).DefaultCellStyle.BackColor = Color.Lime
             ' The Tag carries the Phase object that btnOK_Click reports back.
-            dgvPhaseList.Rows(nIndex).Tag = PhaseIns
+            dgvPhaseList.Rows(nIndex).Tag = SuggestedPhase
         Next
 
         ' Allowed next phases are appended after the sorted suggestions and are not sorted
@@ -187,8 +187,8 @@ Public Class CPPhaseChooseForm
             '添加其他步骤
             For Each Phase As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase In _clsCurPhaseIns.phase.toPhases
                 Dim bFound As Boolean = False
-                For Each PhaseIns As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase In clsPhaseCollection
-                    If Phase.id = PhaseIns.id Then
+                For Each SuggestedPhase As IHDWSAccess.IHDExtended.IHDClinicalPathway.Phase In clsPhaseCollection
+                    If Phase.id = SuggestedPhase.id Then
                         bFound = True
                         Exit For
                     End If
