@@ -79,7 +79,7 @@ Public Class WizardForm
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function setNaviInfo(ByVal nPrevIndex As Integer, ByVal nCurIndex As Integer) As Boolean
-        Dim nItalicIndex As Integer = 0
+        Dim nBoldIndex As Integer = 0
         ' The old title RTF is kept so it can be restored if the previous page refuses to close.
         Dim strOrgRtf As String = Me.rtxtNaviInfo.Rtf
 
@@ -129,7 +129,7 @@ LOOPEND:
                 ' The index stops before the trailing separator. Titles of 4 characters each with
                 ' current index 1 give "AAAA－BBBB－" (length 10), so the first 9 characters are
                 ' bolded.
-                nItalicIndex = rtxtNaviInfo.Text.Length - 1
+                nBoldIndex = rtxtNaviInfo.Text.Length - 1
 
                 If bItemIsSelected Then
                     '获取之前的元素是否能够自动关闭，如果能够自动关闭，并且之前的也完成了数据采集那么关闭
@@ -186,9 +186,7 @@ LOOPEND:
                             AddHandler CType(objForm, CPBindSuccessForm).GotoCPManager, AddressOf frm_GotoCPManager
                         End If
                         objForm.StartPosition = FormStartPosition.Manual
-                        Dim nLocX As Integer = 0
-                        Dim nLocY As Integer = 0
-                        objForm.Location = New Point(nLocX, nLocY)
+                        objForm.Location = New Point(0, 0)
                         ' This removes the previous page from the panel without disposing it. Its
                         ' list entry keeps the same form for going back.
                         pnlMain.Controls.Clear()
@@ -200,22 +198,22 @@ LOOPEND:
                         ' 778x504, so the form is 768x494. With the list hidden the width is 625.
                         ' When maximized, the page fills the panel instead.
                         If Me.WindowState <> FormWindowState.Maximized Then
-                            Dim ScreenHeight As Integer = 0, ScreenWidth As Integer = 0
-                            ScreenWidth = dgvApplySheet.Width + CType(objForm, Form).Width + 25
-                            ScreenHeight = CType(objForm, Form).Height + rtxtNaviInfo.Height + Panel2.Height + 43
+                            Dim nFormHeight As Integer = 0, nFormWidth As Integer = 0
+                            nFormWidth = dgvApplySheet.Width + objForm.Width + 25
+                            nFormHeight = objForm.Height + rtxtNaviInfo.Height + Panel2.Height + 43
                             If dgvApplySheet.Visible = False Then
-                                ScreenWidth = ScreenWidth - dgvApplySheet.Width
+                                nFormWidth = nFormWidth - dgvApplySheet.Width
                             End If
-                            If ScreenWidth > System.Windows.Forms.Screen.AllScreens(0).Bounds.Width Then
-                                ScreenWidth = System.Windows.Forms.Screen.AllScreens(0).Bounds.Width
+                            If nFormWidth > System.Windows.Forms.Screen.AllScreens(0).Bounds.Width Then
+                                nFormWidth = System.Windows.Forms.Screen.AllScreens(0).Bounds.Width
                             End If
 
-                            If ScreenHeight > System.Windows.Forms.Screen.AllScreens(0).Bounds.Height Then
-                                ScreenHeight = System.Windows.Forms.Screen.AllScreens(0).Bounds.Height
+                            If nFormHeight > System.Windows.Forms.Screen.AllScreens(0).Bounds.Height Then
+                                nFormHeight = System.Windows.Forms.Screen.AllScreens(0).Bounds.Height
                             End If
-                            Me.Size = New Size(ScreenWidth - 10, ScreenHeight - 10)
+                            Me.Size = New Size(nFormWidth - 10, nFormHeight - 10)
                         Else
-                            CType(objForm, Form).Dock = DockStyle.Fill
+                            objForm.Dock = DockStyle.Fill
                         End If
                     End If
                     ' The host is told once which sheet is selected on entering the step.
@@ -226,7 +224,7 @@ LOOPEND:
 
         ' Setting Text drops earlier formatting, so the bold is applied after the trim.
         rtxtNaviInfo.Text = Me.rtxtNaviInfo.Text.TrimEnd("－"c)
-        rtxtNaviInfo.Select(0, nItalicIndex)
+        rtxtNaviInfo.Select(0, nBoldIndex)
         rtxtNaviInfo.SelectionFont = New Font(rtxtNaviInfo.Font, FontStyle.Bold)
         rtxtNaviInfo.Select(0, 0)
 
