@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Namespace ClinicalPathWay
 ''' <summary>
 ''' Panel that animates Show, Hide and Visible by resizing itself one step per timer tick until it
-''' reaches m_nOriSize or zero.
+''' reaches m_szOriSize or zero.
 ''' </summary>
 Public Class AnimateShowingPanel
 
@@ -24,7 +24,7 @@ Public Class AnimateShowingPanel
     ''' <summary>
     ''' Full size the animation grows to; both step sizes are derived from it.
     ''' </summary>
-    Private m_nOriSize As Size
+    Private m_szOriSize As Size
     ''' <summary>
     ''' True while growing, False while shrinking; each tick reads it to pick the phase.
     ''' </summary>
@@ -82,8 +82,8 @@ Public Class AnimateShowingPanel
     Public Shadows Sub Show()
         If _bAnimateShowing Then
             ' 一共17帧动画，每帧加速度为2
-            m_nWidthIncrement = Me.m_nOriSize.Width / 17
-            m_nHeightIncrement = Me.m_nOriSize.Height / 17
+            m_nWidthIncrement = Me.m_szOriSize.Width / 17
+            m_nHeightIncrement = Me.m_szOriSize.Height / 17
             m_nAcceleration = 2
             ' The base control is made visible first so the growth is seen from the current size.
             MyBase.Show()
@@ -96,8 +96,8 @@ Public Class AnimateShowingPanel
 
     Public Shadows Sub Hide()
         If _bAnimateShowing Then
-            m_nWidthIncrement = Me.m_nOriSize.Width / 17
-            m_nHeightIncrement = Me.m_nOriSize.Height / 17
+            m_nWidthIncrement = Me.m_szOriSize.Width / 17
+            m_nHeightIncrement = Me.m_szOriSize.Height / 17
             m_nAcceleration = 2
             ' The panel stays visible while it shrinks; the base Hide runs only in the tick, once
             ' the size reaches zero.
@@ -135,8 +135,8 @@ Public Class AnimateShowingPanel
         If m_bCurVisible Then
             ' Growth ends only when both sides reach the full size. The exact assignment removes
             ' the overshoot left by rounded steps.
-            If Me.Width >= m_nOriSize.Width AndAlso Me.Height >= m_nOriSize.Height Then
-                Me.Size = m_nOriSize
+            If Me.Width >= m_szOriSize.Width AndAlso Me.Height >= m_szOriSize.Height Then
+                Me.Size = m_szOriSize
                 tmShowing.Stop()
             Else
                 Select Case _eDirection
@@ -154,14 +154,14 @@ Public Class AnimateShowingPanel
                     Case Enum_ShowingType.Up_To_Down
                         ' Vertical directions keep the full width throughout, and horizontal ones
                         ' keep the full height.
-                        Me.Size = New Size(m_nOriSize.Width, Me.Height + m_nHeightIncrement)
+                        Me.Size = New Size(m_szOriSize.Width, Me.Height + m_nHeightIncrement)
                     Case Enum_ShowingType.Down_To_Up
-                        Me.Size = New Size(m_nOriSize.Width, Me.Height + m_nHeightIncrement)
+                        Me.Size = New Size(m_szOriSize.Width, Me.Height + m_nHeightIncrement)
                         Me.Location = New System.Drawing.Point(Me.Location.X, Me.Location.Y - m_nHeightIncrement)
                     Case Enum_ShowingType.Left_To_Right
-                        Me.Size = New Size(Me.Width + m_nWidthIncrement, m_nOriSize.Height)
+                        Me.Size = New Size(Me.Width + m_nWidthIncrement, m_szOriSize.Height)
                     Case Enum_ShowingType.Right_To_Left
-                        Me.Size = New Size(Me.Width + m_nWidthIncrement, m_nOriSize.Height)
+                        Me.Size = New Size(Me.Width + m_nWidthIncrement, m_szOriSize.Height)
                         Me.Location = New System.Drawing.Point(Me.Location.X - m_nWidthIncrement, Me.Location.Y)
                 End Select
             End If
@@ -205,14 +205,14 @@ Public Class AnimateShowingPanel
                         Me.Size = New Size(Me.Width - m_nWidthIncrement, Me.Height - m_nHeightIncrement)
                         Me.Location = New System.Drawing.Point(Me.Location.X + m_nWidthIncrement, Me.Location.Y + m_nHeightIncrement)
                     Case Enum_ShowingType.Up_To_Down
-                        Me.Size = New Size(m_nOriSize.Width, Me.Height - m_nHeightIncrement)
+                        Me.Size = New Size(m_szOriSize.Width, Me.Height - m_nHeightIncrement)
                     Case Enum_ShowingType.Down_To_Up
-                        Me.Size = New Size(m_nOriSize.Width, Me.Height - m_nHeightIncrement)
+                        Me.Size = New Size(m_szOriSize.Width, Me.Height - m_nHeightIncrement)
                         Me.Location = New System.Drawing.Point(Me.Location.X, Me.Location.Y + m_nHeightIncrement)
                     Case Enum_ShowingType.Left_To_Right
-                        Me.Size = New Size(Me.Width - m_nWidthIncrement, m_nOriSize.Height)
+                        Me.Size = New Size(Me.Width - m_nWidthIncrement, m_szOriSize.Height)
                     Case Enum_ShowingType.Right_To_Left
-                        Me.Size = New Size(Me.Width - m_nWidthIncrement, m_nOriSize.Height)
+                        Me.Size = New Size(Me.Width - m_nWidthIncrement, m_szOriSize.Height)
                         Me.Location = New System.Drawing.Point(Me.Location.X + m_nWidthIncrement, Me.Location.Y)
                 End Select
             End If

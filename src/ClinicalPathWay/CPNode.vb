@@ -16,7 +16,7 @@ Public Class CPNode
     Private _bActivated As Boolean
     Private _eNodeType As Enum_NodeType
     Private _bSelected As Boolean
-    Private CONST_STRING_SELECTEDCOLOR As Color = Color.SkyBlue
+    Private CONST_COLOR_SELECTED As Color = Color.SkyBlue
 
 #Region "Properties"
     Public Enum Enum_NodeType
@@ -98,7 +98,7 @@ Public Class CPNode
             _bSelected = value
 
             If value Then
-                Me.BackColor = CONST_STRING_SELECTEDCOLOR
+                Me.BackColor = CONST_COLOR_SELECTED
                 Me.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
             Else
                 Me.BackColor = Color.Transparent
@@ -248,7 +248,7 @@ Public Class CPNode
         ' Hover uses the same colour as selection. A selected node is left alone so that the mouse
         ' leaving it does not clear its highlight.
         If (Not _bSelected) Then
-            Me.BackColor = CONST_STRING_SELECTEDCOLOR
+            Me.BackColor = CONST_COLOR_SELECTED
         End If
 
         MyBase.OnMouseEnter(e)
@@ -273,7 +273,7 @@ Public Class CPNode
     ''' </summary>
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
         If (Not _bSelected) Then
-            Me.BackColor = CONST_STRING_SELECTEDCOLOR
+            Me.BackColor = CONST_COLOR_SELECTED
         End If
 
         MyBase.OnMouseEnter(e)

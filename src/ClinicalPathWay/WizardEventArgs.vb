@@ -5,13 +5,13 @@ Namespace ClinicalPathWay
         ''' <summary>
         ''' objPreFrm reads and writes this field despite the differing name.
         ''' </summary>
-        Private _objLastFrm As Object
+        Private _objPreFrm As Object
         Public Property objPreFrm() As Object
             Get
-                Return _objLastFrm
+                Return _objPreFrm
             End Get
             Set(ByVal value As Object)
-                _objLastFrm = value
+                _objPreFrm = value
             End Set
         End Property
 
