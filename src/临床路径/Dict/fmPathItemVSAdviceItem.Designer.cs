@@ -279,7 +279,7 @@ namespace 临床路径.Dict
             this.gvCPPathItemDict.OptionsView.ColumnAutoWidth = false;
             this.gvCPPathItemDict.OptionsView.ShowGroupPanel = false;
             this.gvCPPathItemDict.FocusedRowChanged += new DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventHandler(this.gvCPPathItemDict_FocusedRowChanged_1);
-            this.gvCPPathItemDict.DoubleClick += new System.EventHandler(this.gridView1_DoubleClick);
+            this.gvCPPathItemDict.DoubleClick += new System.EventHandler(this.gvCPPathItemDict_DoubleClick);
             // 
             // gridColumn13
             // 

@@ -27,14 +27,12 @@ namespace 临床路径.Dict
         {
             try
             {
-                foreach (var NewRow in ds.Tables["CPPathItemDict"].Rows)
+                foreach (DataRow dr in ds.Tables["CPPathItemDict"].Rows)
                 {
-                    DataRow dr = (DataRow) NewRow;
                     dr.EndEdit();
                 }
-                foreach (var NewRow in ds.Tables["CPPathItemVSAdviceItem"].Rows)
+                foreach (DataRow dr in ds.Tables["CPPathItemVSAdviceItem"].Rows)
                 {
-                    DataRow dr = (DataRow) NewRow;
                     dr.EndEdit();
                 }
                 // GetChanges returns null when no row in any table was added, modified or deleted.
@@ -131,13 +129,13 @@ namespace 临床路径.Dict
                 DataRow dr = this.gvCPPathItemDict.GetDataRow(gvCPPathItemDict.FocusedRowHandle);
                 if (dr == null) return;
 
-                using (fmDeptCheck obj = new fmDeptCheck())
+                using (fmDeptCheck fmDept = new fmDeptCheck())
                 {
                     // The department is written only when the dialog closes with OK; cancelling
                     // leaves No_Dept unchanged.
-                    if (obj.ShowDialog() == DialogResult.OK)
+                    if (fmDept.ShowDialog() == DialogResult.OK)
                     {
-                        dr["No_Dept"] = obj._DeptId;
+                        dr["No_Dept"] = fmDept._DeptId;
                         dr.EndEdit();
                     }
                 }
@@ -149,7 +147,7 @@ namespace 临床路径.Dict
         }
 
 
-        private void gridView1_DoubleClick(object sender, EventArgs e)
+        private void gvCPPathItemDict_DoubleClick(object sender, EventArgs e)
         {
             try
             {
@@ -228,9 +226,8 @@ namespace 临床路径.Dict
                 Int32[] S_index = this.gvPubAdviceItem.GetSelectedRows();
                 for (int i = 0; i < S_index.Length; i++)
                 {
-                    var I = S_index[i];
                     DataRow dr = this.gvCPPathItemDict.GetDataRow(this.gvCPPathItemDict.FocusedRowHandle);
-                    DataRow drSource = this.gvPubAdviceItem.GetDataRow(I);
+                    DataRow drSource = this.gvPubAdviceItem.GetDataRow(S_index[i]);
 
                     DataRow dl = ds.Tables["CPPathItemVSAdviceItem"].NewRow();
                     dl["iPathAdviceId"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
@@ -341,9 +338,8 @@ namespace 临床路径.Dict
                 Int32[] S_index = this.gridView3.GetSelectedRows();
                 for (int i = 0; i < S_index.Length; i++)
                 {
-                    var I = S_index[i];
                     DataRow dr = this.gvCPPathItemDict.GetDataRow(this.gvCPPathItemDict.FocusedRowHandle);
-                    DataRow drSource = this.gridView3.GetDataRow(I);
+                    DataRow drSource = this.gridView3.GetDataRow(S_index[i]);
 
                     DataRow dl = ds.Tables["CPPathItemVSAdviceItem"].NewRow();
                     dl["iPathAdviceId"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
@@ -444,9 +440,8 @@ namespace 临床路径.Dict
                 Int32[] S_index = this.gridView7.GetSelectedRows();
                 for (int i = 0; i < S_index.Length; i++)
                 {
-                    var I = S_index[i];
                     DataRow dr = this.gvCPPathItemDict.GetDataRow(this.gvCPPathItemDict.FocusedRowHandle);
-                    DataRow drSource = this.gridView7.GetDataRow(I);
+                    DataRow drSource = this.gridView7.GetDataRow(S_index[i]);
 
                     DataRow dl = ds.Tables["CPPathItemVSAdviceItem"].NewRow();
                     dl["iPathAdviceId"] = QuaroLix.Clients.Commons.IdCenter.GetIdWithTableName("CPPathItemVSAdviceItem");
