@@ -50,14 +50,14 @@ namespace 临床路径.Dict
                 {
                     row.EndEdit();
                 }
-                foreach (DataRow row2 in this.dsPathItems.Tables["CPDictPathItem"].Rows)
+                foreach (DataRow row in this.dsPathItems.Tables["CPDictPathItem"].Rows)
                 {
-                    row2.EndEdit();
+                    row.EndEdit();
                 }
                 // GetChanges returns null when no row was added, modified or deleted, which is the
                 // only case reported as nothing to save.
-                DataSet dataSet = this.dsPathItems.GetChanges();
-                if (dataSet == null)
+                DataSet dsChanges = this.dsPathItems.GetChanges();
+                if (dsChanges == null)
                 {
                     MessageBox.Show("数据没有修改，无需保存！");
                 }
@@ -66,15 +66,11 @@ namespace 临床路径.Dict
                     // The changes are merged into a fresh DataSet so keys can be set for the save
                     // call without touching the bound tables.
                     DataSet dsParam = new DataSet();
-                    dsParam.Merge(dataSet);
-                    DataTable table = dsParam.Tables["CPPathItemDetails"];
+                    dsParam.Merge(dsChanges);
                     // Primary keys are set on the copy: detail items by iItemDetailId and orders
                     // by iPathAdvice, the keys SaveData is given to identify rows.
-                    DataColumn[] columns = new DataColumn[] { dsParam.Tables["CPPathItemDetails"].Columns["iItemDetailId"] };
-                    table.PrimaryKey = columns;
-                    DataTable table2 = dsParam.Tables["CPDictPathItem"];
-                    columns = new DataColumn[] { dsParam.Tables["CPDictPathItem"].Columns["iPathAdvice"] };
-                    table2.PrimaryKey = columns;
+                    dsParam.Tables["CPPathItemDetails"].PrimaryKey = new DataColumn[] { dsParam.Tables["CPPathItemDetails"].Columns["iItemDetailId"] };
+                    dsParam.Tables["CPDictPathItem"].PrimaryKey = new DataColumn[] { dsParam.Tables["CPDictPathItem"].Columns["iPathAdvice"] };
                     using (PathDb db = new PathDb())
                         db.SaveData(dsParam);
                     // Accepting changes only after SaveData returns keeps the pending rows if the
@@ -96,27 +92,27 @@ namespace 临床路径.Dict
                 // Each selected catalogue row becomes one detail item under the order focused in
                 // gridView1; the order's DrAdviceType is checked per row, so an empty type stops
                 // the loop before any row is added.
-                foreach (int num in this.gridView4.GetSelectedRows())
+                foreach (int rowHandle in this.gridView4.GetSelectedRows())
                 {
-                    DataRow dataRow = this.gridView1.GetDataRow(this.gridView1.FocusedRowHandle);
-                    if (dataRow["DrAdviceType"].ToString() == "")
+                    DataRow drAdvice = this.gridView1.GetDataRow(this.gridView1.FocusedRowHandle);
+                    if (drAdvice["DrAdviceType"].ToString() == "")
                     {
                         MessageBox.Show("请先选择医嘱长期临时");
                         return;
                     }
-                    DataRow row3 = this.gridView4.GetDataRow(num);
-                    DataRow row4 = this.dsPathItems.Tables["CPPathItemDetails"].NewRow();
-                    row4["iItemDetailId"] = IdCenter.GetIdWithTableName("CPPathItemDetails");
-                    row4["iPathAdvice"] = dataRow["iPathAdvice"];
-                    row4["DrAdviceType"] = dataRow["DrAdviceType"];
-                    row4["No_ClinicItemType"] = 1;
-                    row4["No_ClinicItem"] = -1;
-                    row4["CorNo_Item"] = row3["idrugdetailid"];
-                    row4["DrAdviceName"] = row3["zm"];
-                    row4["cDgspecification"] = row3["gg"];
-                    row4["jlxs"] = row3["jlxs"];
-                    row4["DosageUnit"] = row3["dw"];
-                    row4["iDrugTyper"] = row3["idgtype"];
+                    DataRow drDrug = this.gridView4.GetDataRow(rowHandle);
+                    DataRow drDetail = this.dsPathItems.Tables["CPPathItemDetails"].NewRow();
+                    drDetail["iItemDetailId"] = IdCenter.GetIdWithTableName("CPPathItemDetails");
+                    drDetail["iPathAdvice"] = drAdvice["iPathAdvice"];
+                    drDetail["DrAdviceType"] = drAdvice["DrAdviceType"];
+                    drDetail["No_ClinicItemType"] = 1;
+                    drDetail["No_ClinicItem"] = -1;
+                    drDetail["CorNo_Item"] = drDrug["idrugdetailid"];
+                    drDetail["DrAdviceName"] = drDrug["zm"];
+                    drDetail["cDgspecification"] = drDrug["gg"];
+                    drDetail["jlxs"] = drDrug["jlxs"];
+                    drDetail["DosageUnit"] = drDrug["dw"];
+                    drDetail["iDrugTyper"] = drDrug["idgtype"];
                     // Grouping rule: the first item added after a new group is requested, or when
                     // no group exists yet, starts a group whose id is its own iItemDetailId; every
                     // later item reuses that id as Parent until a new group is requested again.
@@ -124,16 +120,16 @@ namespace 临床路径.Dict
                     // Parent = 501.
                     if ((this.gourpid == 0) || this.IsNewgourp)
                     {
-                        this.gourpid = Common.ToInt(row4["iItemDetailId"]);
+                        this.gourpid = Common.ToInt(drDetail["iItemDetailId"]);
                     }
-                    row4["Parent"] = this.gourpid;
+                    drDetail["Parent"] = this.gourpid;
                     // Cleared after every item, so only the first item of a multi-row selection
                     // opens the new group and the rest join it.
                     this.IsNewgourp = false;
-                    this.dsPathItems.Tables["CPPathItemDetails"].Rows.Add(row4);
+                    this.dsPathItems.Tables["CPPathItemDetails"].Rows.Add(drDetail);
                     // The row is already added, so EndEdit here only closes any pending edit; the
                     // save handler relies on rows being out of edit mode before GetChanges.
-                    row4.EndEdit();
+                    drDetail.EndEdit();
                 }
                 // Rebinds the tree so the new items appear under the focused order.
                 this.TabRefresh();
