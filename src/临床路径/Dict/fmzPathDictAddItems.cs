@@ -291,38 +291,37 @@ namespace 临床路径.Dict
                 // Tabs are built after the tables exist because building them selects the first
                 // tab and binds its grid at once.
                 this.intiTabControl();
-                DataView dataView = Data.GetDataView("CPPathRunType");
-                this.repositoryItemLookUpEdit_iPathRunType.DataSource = dataView;
+                DataView dvPathRunType = Data.GetDataView("CPPathRunType");
+                this.repositoryItemLookUpEdit_iPathRunType.DataSource = dvPathRunType;
                 this.repositoryItemLookUpEdit_iPathRunType.DisplayMember = "cName";
                 this.repositoryItemLookUpEdit_iPathRunType.ValueMember = "iPathRunType";
-                this.repositoryItemLookUpEdit_PathRunType.DataSource = dataView;
+                this.repositoryItemLookUpEdit_PathRunType.DataSource = dvPathRunType;
                 this.repositoryItemLookUpEdit_PathRunType.DisplayMember = "cName";
                 this.repositoryItemLookUpEdit_PathRunType.ValueMember = "iPathRunType";
                 this.repositoryItemLookUpEdit_PathRunType.Columns.Add(new LookUpColumnInfo("cName"));
-                DataView dataView2 = Data.GetDataView("CPPathTypeDict");
-                this.repositoryItemLookUpEdit_iPathType.DataSource = dataView2;
+                DataView dvPathType = Data.GetDataView("CPPathTypeDict");
+                this.repositoryItemLookUpEdit_iPathType.DataSource = dvPathType;
                 this.repositoryItemLookUpEdit_iPathType.DisplayMember = "cName";
                 this.repositoryItemLookUpEdit_iPathType.ValueMember = "iPathType";
-                this.rep_PathType.DataSource = dataView2;
+                this.rep_PathType.DataSource = dvPathType;
                 this.rep_PathType.DisplayMember = "cName";
                 this.rep_PathType.ValueMember = "iPathType";
                 this.rep_PathType.NullText = "";
-                this.rep_iPathType1.DataSource = dataView2;
+                this.rep_iPathType1.DataSource = dvPathType;
                 this.rep_iPathType1.DisplayMember = "cName";
                 this.rep_iPathType1.ValueMember = "iPathType";
                 this.rep_iPathType1.NullText = "";
                 this.rep_iPathType1.Columns.Add(new LookUpColumnInfo("cName"));
-                DataView dataView3 = Data.GetDataView("pubAdviceType");
-                this.repositoryItemLookUpEdit_iAdviceTypeID.DataSource = dataView3;
+                DataView dvAdviceType = Data.GetDataView("pubAdviceType");
+                this.repositoryItemLookUpEdit_iAdviceTypeID.DataSource = dvAdviceType;
                 this.repositoryItemLookUpEdit_iAdviceTypeID.DisplayMember = "cName";
                 this.repositoryItemLookUpEdit_iAdviceTypeID.ValueMember = "iAdviceTypeId";
-                this.rep_AdviceType.DataSource = dataView3;
+                this.rep_AdviceType.DataSource = dvAdviceType;
                 this.rep_AdviceType.DisplayMember = "cName";
                 this.rep_AdviceType.ValueMember = "iAdviceTypeId";
                 this.rep_AdviceType.NullText = "";
                 this.rep_AdviceType.Columns.Add(new LookUpColumnInfo("cName"));
-                DataView dataView4 = Data.GetDataView("DictStaff");
-                this.repositoryItemLookUpEdit_staff.DataSource = dataView4;
+                this.repositoryItemLookUpEdit_staff.DataSource = Data.GetDataView("DictStaff");
                 this.repositoryItemLookUpEdit_staff.DisplayMember = "StaffName";
                 this.repositoryItemLookUpEdit_staff.ValueMember = "No_Staff";
                 this.repositoryItemLookUpEdit1.DataSource = Data.GetDataView("DictDrugTyper");
@@ -337,44 +336,37 @@ namespace 临床路径.Dict
                 this.repositoryItemLookUpEdit4.DataSource = Data.GetDataView("DictPosionClass");
                 this.repositoryItemLookUpEdit4.DisplayMember = "cPosionName";
                 this.repositoryItemLookUpEdit4.ValueMember = "cPosionCode";
-                DataView dataView5 = Data.GetDataView("pubDrug");
-                this.repositoryItemLookUpEditDrug.DataSource = dataView5;
+                this.repositoryItemLookUpEditDrug.DataSource = Data.GetDataView("pubDrug");
                 this.repositoryItemLookUpEditDrug.ValueMember = "HisCode";
                 this.repositoryItemLookUpEditDrug.DisplayMember = "cName";
                 this.repositoryItemLookUpEditDrug.NullText = "";
-                DataView dataView6 = Data.GetDataView("DictDept");
-                this.repositoryItemLookUpEditDept.DataSource = dataView6;
+                this.repositoryItemLookUpEditDept.DataSource = Data.GetDataView("DictDept");
                 this.repositoryItemLookUpEditDept.ValueMember = "No_Dept";
                 this.repositoryItemLookUpEditDept.DisplayMember = "DeptName";
                 this.repositoryItemLookUpEditDept.NullText = "";
-                DataView dataView7 = Data.GetDataView("SampleInfo");
-                this.repositoryItemLookUpEditSample.DataSource = dataView7;
+                this.repositoryItemLookUpEditSample.DataSource = Data.GetDataView("SampleInfo");
                 this.repositoryItemLookUpEditSample.ValueMember = "Num";
                 this.repositoryItemLookUpEditSample.DisplayMember = "SampleName";
                 this.repositoryItemLookUpEditSample.NullText = "";
-                DataView dataView8 = Data.GetDataView("WorkGroupInfo");
-                this.repositoryItemLookUpEditGroup.DataSource = dataView8;
+                this.repositoryItemLookUpEditGroup.DataSource = Data.GetDataView("WorkGroupInfo");
                 this.repositoryItemLookUpEditGroup.ValueMember = "Num";
                 this.repositoryItemLookUpEditGroup.DisplayMember = "WorkGroup";
                 this.repositoryItemLookUpEditGroup.NullText = "";
-                DataView dataView9 = Data.GetDataView("DictClinicItemType");
-                this.repositoryItemLookUpEdit49.DataSource = dataView9;
+                this.repositoryItemLookUpEdit49.DataSource = Data.GetDataView("DictClinicItemType");
                 this.repositoryItemLookUpEdit49.ValueMember = "No_ClinicItemType";
                 this.repositoryItemLookUpEdit49.DisplayMember = "ClinicItemTypeName";
                 this.repositoryItemLookUpEdit49.NullText = "";
-                DataView dataView10 = Data.GetDataView("pubAdviceType");
-                this.repositoryItemLookUpEdit48.DataSource = dataView10;
+                this.repositoryItemLookUpEdit48.DataSource = Data.GetDataView("pubAdviceType");
                 this.repositoryItemLookUpEdit48.DisplayMember = "cName";
                 this.repositoryItemLookUpEdit48.ValueMember = "iAdviceTypeId";
                 this.repositoryItemLookUpEdit48.NullText = "";
-                DataView dataView11 = Data.GetDataView("DictMedicineWay");
-                dataView11.Sort = "No_MedicineWay";
-                this.repositoryItemLookUpEdit50.DataSource = dataView11;
+                DataView dvMedicineWay = Data.GetDataView("DictMedicineWay");
+                dvMedicineWay.Sort = "No_MedicineWay";
+                this.repositoryItemLookUpEdit50.DataSource = dvMedicineWay;
                 this.repositoryItemLookUpEdit50.ValueMember = "No_MedicineWay";
                 this.repositoryItemLookUpEdit50.DisplayMember = "MedicineWayName";
                 this.repositoryItemLookUpEdit50.NullText = "";
-                DataView dataView12 = Data.GetDataView("DictFrequency");
-                this.repositoryItemLookUpEdit51.DataSource = dataView12;
+                this.repositoryItemLookUpEdit51.DataSource = Data.GetDataView("DictFrequency");
                 this.repositoryItemLookUpEdit51.ValueMember = "No_Frequency";
                 this.repositoryItemLookUpEdit51.DisplayMember = "FrequencyCode";
                 this.repositoryItemLookUpEdit51.NullText = "";
@@ -448,7 +440,7 @@ namespace 临床路径.Dict
         {
             try
             {
-                DataView dataView = new DataView(this.dsPathItems.Tables["CPPathItemDict"]);
+                DataView dvPathItem = new DataView(this.dsPathItems.Tables["CPPathItemDict"]);
                 // Assumes gridView1 is bound to a DataView, which tabControl1_SelectedIndexChanged
                 // sets before calling here.
                 DataView dataSource = this.gridView1.DataSource as DataView;
@@ -466,24 +458,24 @@ namespace 临床路径.Dict
                     // filter "iPathItem not in (3,7,9)".
                     str = str.Remove(str.Length - 1);
                     str = str + ")";
-                    dataView.RowFilter = "iPathItem not " + str;
+                    dvPathItem.RowFilter = "iPathItem not " + str;
                 }
-                this.gcCPPathItemDict.DataSource = dataView;
+                this.gcCPPathItemDict.DataSource = dvPathItem;
                 List<string> fieldList = new List<string> {
                     "cSpellCode",
                     "cItemCode",
                     "cItemName",
                     "cInputCode"
                 };
-                this.textBoxFilter1.Init(dataView, fieldList);
-                DataView view3 = new DataView(this.dsPathItems.Tables["DictDrug"]);
+                this.textBoxFilter1.Init(dvPathItem, fieldList);
+                DataView dvDictDrug = new DataView(this.dsPathItems.Tables["DictDrug"]);
                 if (dataSource.Count > 0)
                 {
                     // The same id list from iPathAdviceItem is applied to the drug and lab
                     // catalogues, matched on their own key columns.
-                    view3.RowFilter = "no_dictdrug not " + str;
+                    dvDictDrug.RowFilter = "no_dictdrug not " + str;
                 }
-                this.gridControl2.DataSource = view3;
+                this.gridControl2.DataSource = dvDictDrug;
                 fieldList = new List<string> {
                     "cDgName",
                     "cDgGeneralName",
@@ -496,23 +488,23 @@ namespace 临床路径.Dict
                     "cDgOtherCode2",
                     "HisCode"
                 };
-                this.textBoxFilter3.Init(view3, fieldList);
-                DataView view4 = new DataView(this.dsPathItems.Tables["pubDictLabItem"]);
+                this.textBoxFilter3.Init(dvDictDrug, fieldList);
+                DataView dvLabItem = new DataView(this.dsPathItems.Tables["pubDictLabItem"]);
                 if (dataSource.Count > 0)
                 {
-                    view4.RowFilter = "num not " + str;
+                    dvLabItem.RowFilter = "num not " + str;
                 }
-                this.gridControl3.DataSource = view4;
+                this.gridControl3.DataSource = dvLabItem;
                 fieldList = new List<string> {
                     "Code",
                     "Spell",
                     "cPrintName"
                 };
-                this.textBoxFilter4.Init(view4, fieldList);
+                this.textBoxFilter4.Init(dvLabItem, fieldList);
                 // This drug catalogue is loaded separately and is never filtered by the orders; it
                 // is the list button1_Click reads from through gridView4.
-                DataView dataView2 = Data.GetDataView("DrugDict");
-                this.gridControl4.DataSource = dataView2;
+                DataView dvDrugDict = Data.GetDataView("DrugDict");
+                this.gridControl4.DataSource = dvDrugDict;
                 fieldList = new List<string> {
                     "ZM",
                     "id_zm",
@@ -524,7 +516,7 @@ namespace 临床路径.Dict
                     "id_wb",
                     "idcode"
                 };
-                this.textBoxFilter2.Init(dataView2, fieldList);
+                this.textBoxFilter2.Init(dvDrugDict, fieldList);
             }
             catch (Exception exception)
             {
