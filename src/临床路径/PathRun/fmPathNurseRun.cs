@@ -158,7 +158,7 @@ namespace 临床路径.PathRun
         /// Binds the lookup editors to their dictionaries before reflesh fills the grid, so coded
         /// columns show names as soon as data arrives.
         /// </summary>
-        private void fmPathDoctorRun_Load(object sender, EventArgs e)
+        private void fmPathNurseRun_Load(object sender, EventArgs e)
         {
             try
             {
@@ -478,13 +478,13 @@ namespace 临床路径.PathRun
                     MessageBox.Show("请选择要提交的路径医嘱！");
                     return;
                 }
-                bool bTemp = true;
+                bool bHasNextStage = true;
                 // On the last tab there is no later stage to delay into, so fmChangRun is told
                 // false.
                 if (tabControl1.SelectedIndex + 1 == tabControl1.TabPages.Count)
-                    bTemp = false;
+                    bHasNextStage = false;
 
-                fmChangRun fw = new fmChangRun(drs, _iClinicPath, bTemp);
+                fmChangRun fw = new fmChangRun(drs, _iClinicPath, bHasNextStage);
                 if (fw.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow dr1 in drs)
@@ -612,7 +612,7 @@ namespace 临床路径.PathRun
         /// <summary>
         /// KeyPreview is on, so Alt+R, Alt+V and Alt+Q work from any control on the form.
         /// </summary>
-        private void fmPathDoctorRun_KeyDown(object sender, KeyEventArgs e)
+        private void fmPathNurseRun_KeyDown(object sender, KeyEventArgs e)
         {
             try
             {
@@ -667,12 +667,12 @@ namespace 临床路径.PathRun
                     int iNewType = QuaroLix.Clients.Commons.Common.ToInt(dr["iPathRunType"]);
 
                     DataRow[] drs = dsCPClinicPathRun.Tables[3].Select("sel=1");
-                    foreach (DataRow drNew in drs)
+                    foreach (DataRow drSel in drs)
                     {
-                        int iNewType1 = QuaroLix.Clients.Commons.Common.ToInt(drNew["iPathRunType"]);
+                        int iSelType = QuaroLix.Clients.Commons.Common.ToInt(drSel["iPathRunType"]);
                         if (iOldType == -1)
                         {
-                            iOldType = iNewType1;
+                            iOldType = iSelType;
                         }
                         if (iOldType != iNewType) return;
                     }
@@ -1021,8 +1021,8 @@ namespace 临床路径.PathRun
 
 
                     //判断是否有变异延后的
-                    DataRow dr3 = gridView1.GetDataRow(gridView1.FocusedRowHandle);
-                    string sTime = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1  and iPathRun=" + dr3["iPathRun"].ToString();
+                    DataRow drFocused = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                    string sTime = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1  and iPathRun=" + drFocused["iPathRun"].ToString();
                     DataRow[] drs = dsCPClinicPathRun.Tables[3].Select(sTime);
                     if (drs.Length > 0 && iTime > 0)
                     {
@@ -1255,13 +1255,13 @@ namespace 临床路径.PathRun
                 DataRow[] drs = dsCPClinicPathRun.Tables[3].Select("1=1");
 
                 fmYanChiDay fm = new fmYanChiDay();
-                DataRow drs1 = gridView1.GetDataRow(gridView1.FocusedRowHandle);
-                if (drs1 == null) return;
+                DataRow drFocused = gridView1.GetDataRow(gridView1.FocusedRowHandle);
+                if (drFocused == null) return;
                 if (fm.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow dr in drs)
                     {
-                        if (dr["iInDays"].ToInt() < drs1["iInDays"].ToInt()) continue; 
+                        if (dr["iInDays"].ToInt() < drFocused["iInDays"].ToInt()) continue; 
                         // Rows without a plan date are left alone, so they keep no plan date.
                         if (dr["dPlanDate"] == DBNull.Value) continue;
 
@@ -1332,11 +1332,11 @@ namespace 临床路径.PathRun
                     MessageBox.Show("没有要提交的路径医嘱！");
                     return;
                 }
-                bool bTemp = true;
+                bool bHasNextStage = true;
                 if (tabControl1.SelectedIndex + 1 == tabControl1.TabPages.Count)
-                    bTemp = false;
+                    bHasNextStage = false;
 
-                fmChangRun fw = new fmChangRun(drs, _iClinicPath, bTemp);
+                fmChangRun fw = new fmChangRun(drs, _iClinicPath, bHasNextStage);
                 if (fw.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow dr1 in drs)
@@ -2602,8 +2602,8 @@ namespace 临床路径.PathRun
             this.KeyPreview = true;
             this.Name = "fmPathDoctorRun";
             this.Text = "医生临床路径执行";
-            this.Load += new System.EventHandler(this.fmPathDoctorRun_Load);
-            this.KeyDown += new System.Windows.Forms.KeyEventHandler(this.fmPathDoctorRun_KeyDown);
+            this.Load += new System.EventHandler(this.fmPathNurseRun_Load);
+            this.KeyDown += new System.Windows.Forms.KeyEventHandler(this.fmPathNurseRun_KeyDown);
             ((System.ComponentModel.ISupportInitialize)(this.repositoryItemCheckEdit4)).EndInit();
             ((System.ComponentModel.ISupportInitialize)(this.rep_result)).EndInit();
             this.groupBox1.ResumeLayout(false);
