@@ -352,12 +352,12 @@ namespace 临床路径.PathRun
                     MessageBox.Show("请选择要提交的路径医嘱！");
                     return;
                 }
-                bool iY = true;
-                // fmChangRun is told whether a later stage exists (iY). On the last tab there is
-                // none for a postponement to move into.
+                bool bHasNextStage = true;
+                // fmChangRun is told whether a later stage exists (bHasNextStage). On the last tab
+                // there is none for a postponement to move into.
                 if (tabControl1.SelectedIndex + 1 == tabControl1.TabPages.Count)
-                    iY = false;
-                fmChangRun fm = new fmChangRun(dr, _iClinicPath, iY);
+                    bHasNextStage = false;
+                fmChangRun fm = new fmChangRun(dr, _iClinicPath, bHasNextStage);
                 if (fm.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow t in dr)
@@ -518,19 +518,19 @@ namespace 临床路径.PathRun
                 if (dr["sel"].ToString() == "0")
                 {
                     int iType = -1;
-                    int a = Common.ToInt(dr["iPathRunType"]);
+                    int iNewType = Common.ToInt(dr["iPathRunType"]);
                     // A row can join the selection only if its iPathRunType equals that of the
                     // rows already ticked. bt_Run_Click passes only the first selected row's type
                     // to fmRunStaff, so mixed types would all be signed off under that one type.
                     DataRow[] dr1 = dsCPClinicPathRun.Tables[3].Select("sel=1");
                     foreach (DataRow t in dr1)
                     {
-                        int b = Common.ToInt(t["iPathRunType"]);
+                        int iSelType = Common.ToInt(t["iPathRunType"]);
                         if (iType == -1)
                         {
-                            iType = b;
+                            iType = iSelType;
                         }
-                        if (iType != a)
+                        if (iType != iNewType)
                             return;
                     }
                     dr["sel"] = 1;
@@ -669,7 +669,7 @@ namespace 临床路径.PathRun
                 {
                     QuaroLix.Servers.PathDb pset = new QuaroLix.Servers.PathDb();
                     int t = -100;//路径退出
-                    int ipath = 40;
+                    int iStatus = 40;
                     // t becomes the next stage's iTime, taken from the next tab's Tag, and the
                     // status stays 40. On the last tab t is -88 and the status is 70. The -100
                     // default, which marks the path as exited, is what a quit gives below.
@@ -681,7 +681,7 @@ namespace 临床路径.PathRun
                     else if (tabControl1.SelectedIndex + 1 == tabControl1.TabPages.Count)
                     {
                         t = -88;//结束
-                        ipath = 70;
+                        iStatus = 70;
                     }
                     DataView dv1 = new DataView(dsCPClinicPathRun.Tables[3]);
                     dv1.RowFilter = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=3";
@@ -691,18 +691,17 @@ namespace 临床路径.PathRun
                     if (dv1.Count > 0)
                     {
                         t = -99;//路径终止
-                        ipath = 80;
+                        iStatus = 80;
                     }
                     // A quit, saved just before with status 60, keeps that status, and the path
                     // takes the exit value.
                     if (Common.ToBoolean(dsCPClinicPathRun.Tables[0].Rows[0]["bQuitFlag"]))
                     {
                         t = -100;
-                        ipath = 60;
+                        iStatus = 60;
                     }
                     //对延后的执行点进行加入 1、查询出延后的执行项
-                    string s11 = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1";
-                    DataRow[] drArray = dsCPClinicPathRun.Tables[3].Select(s11);
+                    DataRow[] drArray = dsCPClinicPathRun.Tables[3].Select("iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1");
                     // Postponed rows (result 1) are copied into the next stage only when one
                     // exists (t > 0). On the last stage or after a stop they are not carried
                     // anywhere.
@@ -774,7 +773,7 @@ namespace 临床路径.PathRun
 
                     //修改执行点
                     string st = "update CPPatient set iEditTime={0},iStatus={1},dRunOverDate='{2}' where iDiagnoseId={3} ";
-                    string sql = string.Format(st, t, ipath, DateTime.Now, _iDiagnseId);
+                    string sql = string.Format(st, t, iStatus, DateTime.Now, _iDiagnseId);
                     pset.ExecuteSqlCmd(sql);
                     pset.Dispose();
                     // The select column and the selection buttons are hidden at once, so the
@@ -785,7 +784,7 @@ namespace 临床路径.PathRun
                     // The selection only moves to the next tab when the status is not 80 or 70.
                     // Moving fires tabControl1_SelectedIndexChanged, which makes the new stage
                     // editable because iEditPage has just been set to t.
-                    if (ipath != 80 && ipath != 70)//路径结束或终止
+                    if (iStatus != 80 && iStatus != 70)//路径结束或终止
                     {
                         tabControl1.SelectedIndex = tabControl1.SelectedIndex + 1;
                     }
@@ -809,7 +808,7 @@ namespace 临床路径.PathRun
                 {
                     QuaroLix.Servers.PathDb pset = new QuaroLix.Servers.PathDb();
                     int t = -100;//路径退出
-                    int ipath = 40;
+                    int iStatus = 40;
                     if (tabControl1.SelectedIndex + 1 < tabControl1.TabPages.Count)
                     {
                         t = Common.ToInt(tabControl1.TabPages[tabControl1.SelectedIndex + 1].Tag);
@@ -818,27 +817,26 @@ namespace 临床路径.PathRun
                     else if (tabControl1.SelectedIndex + 1 == tabControl1.TabPages.Count)
                     {
                         t = -88;//结束
-                        ipath = 70;
+                        iStatus = 70;
                     }
                     DataView dv1 = new DataView(dsCPClinicPathRun.Tables[3]);
                     dv1.RowFilter = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=3";
                     if (dv1.Count > 0)
                     {
                         t = -99;//路径终止
-                        ipath = 80;
+                        iStatus = 80;
                     }
                     if (Common.ToBoolean(dsCPClinicPathRun.Tables[0].Rows[0]["bQuitFlag"]))
                     {
                         t = -100;
-                        ipath = 60;
+                        iStatus = 60;
                     }
                     //对延后的执行点进行加入 1、查询出延后的执行项
                     var dr = gridView1.GetDataRow(gridView1.FocusedRowHandle);
                     // Unlike CheckPathStatus, only the focused row is considered for copying into
                     // the next stage. This matches 执行取消ToolStripMenuItem_Click, which records a
                     // deviation for a single row.
-                    string s11 = "iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1  and iPathRun=" + dr["iPathRun"].ToString();
-                    DataRow[] drArray = dsCPClinicPathRun.Tables[3].Select(s11);
+                    DataRow[] drArray = dsCPClinicPathRun.Tables[3].Select("iTime=" + tabControl1.SelectedTab.Tag.ToString() + " and iVariationResult=1  and iPathRun=" + dr["iPathRun"].ToString());
                     if (drArray.Length > 0 && t > 0)
                     {
                         foreach (DataRow dr1 in drArray)
@@ -901,13 +899,13 @@ namespace 临床路径.PathRun
 
                     //修改执行点
                     string st = "update CPPatient set iEditTime={0},iStatus={1},dRunOverDate='{2}' where iDiagnoseId={3} ";
-                    string sql = string.Format(st, t, ipath, DateTime.Now, _iDiagnseId);
+                    string sql = string.Format(st, t, iStatus, DateTime.Now, _iDiagnseId);
                     pset.ExecuteSqlCmd(sql);
                     pset.Dispose();
                     iEditPage = t;
                     gridColumn9.Visible = false;
                     groupBox2.Visible = false;
-                    if (ipath != 80 && ipath != 70)//路径结束或终止
+                    if (iStatus != 80 && iStatus != 70)//路径结束或终止
                     {
                         tabControl1.SelectedIndex = tabControl1.SelectedIndex + 1;
                     }
@@ -1125,10 +1123,10 @@ namespace 临床路径.PathRun
                     MessageBox.Show("没有要提交的路径医嘱！");
                     return;
                 }
-                bool iY = true;
+                bool bHasNextStage = true;
                 if (tabControl1.SelectedIndex + 1 == tabControl1.TabPages.Count)
-                    iY = false;
-                fmChangRun fm = new fmChangRun(drs, _iClinicPath, iY);
+                    bHasNextStage = false;
+                fmChangRun fm = new fmChangRun(drs, _iClinicPath, bHasNextStage);
                 if (fm.ShowDialog() == DialogResult.OK)
                 {
                     foreach (DataRow t in drs)
